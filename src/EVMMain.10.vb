@@ -1,0 +1,14 @@
+Imports Microsoft.Win32
+Imports Microsoft.VisualBasic.FileIO.FileSystem
+
+Imports System.Net.Mail
+
+Imports System.Drawing.Drawing2D
+
+Imports RKVViewSelection.ISHBL
+Imports SelectionbyTreeview = RKVViewSelection.ISHBL.clsISHBL.SelectionbyTreeview
+
+Partial Public Class EVMMain
+    Inherits ISH.PlugInLib.AbstractPlugInUC
+
+End Class

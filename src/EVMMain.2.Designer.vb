@@ -1,0 +1,45 @@
+Partial Class EVMMain
+    Inherits ISH.PlugInLib.AbstractPlugInUC
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents tbSessionName As System.Windows.Forms.TextBox
+    Friend WithEvents tbSessionVortragender As System.Windows.Forms.TextBox
+    Friend WithEvents tbSessionOrt As System.Windows.Forms.TextBox
+    Friend WithEvents tbSessionBeschreibung As System.Windows.Forms.TextBox
+    Friend WithEvents FlowLayoutPanel5 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents btpsVortragender As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents cbExternerVortragender As System.Windows.Forms.CheckBox
+    Friend WithEvents tbExternerVortragender As System.Windows.Forms.TextBox
+    Friend WithEvents btnSessionZeitenEdit As System.Windows.Forms.Button
+    Friend WithEvents cbTime As System.Windows.Forms.ComboBox
+    Friend WithEvents tbSessionKategorien As System.Windows.Forms.TextBox
+    Friend WithEvents btnKategorienEdit As System.Windows.Forms.Button
+    Friend WithEvents tbSessionKategorienZus As System.Windows.Forms.TextBox
+    Friend WithEvents btnKategorienZusEdit As System.Windows.Forms.Button
+    Friend WithEvents NumMaxTeilnehmer As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumMaxTeilnehmerPassiv As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lbImportData As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents FlowLayoutPanel7 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents FlowLayoutPanel6 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lbHotelZimmerbelegt As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddPersonTermin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddBegleitpersonTermin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddPersonenUnterkunft As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents hlp As ISH.BLL.ISHHelpProvider
+    Friend WithEvents CDayUsersecToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ISHkleineSchriftToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents trvSchulung As ISH.ISH_TreeView
+    Friend WithEvents btnSaveView As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,166 @@
+Imports ISH.XMLStructure
+Imports ISH.BLL
+Imports ISH.PlugInLib
+Imports ISH.BLL.Documents.DocumentHelper
+Imports ISH.BLL.Documents
+
+Public Class FDokumentOhneRKVID
+
+
+#Region "Deklarationen"
+
+    Dim m_ds As ISHDataSource
+
+    Dim m_HID As String
+    Dim m_CatID As Integer
+    Dim m_WID As Integer
+    Dim m_pluginmanager As PlugInManager
+    Dim m_dt As DataTable
+
+#End Region
+
+#Region "Form Events"
+
+    Public Sub New(ByVal ds As ISHDataSource, ByVal HID As String, ByVal CatID As Integer, WID As Integer, pluginmanager As PlugInManager)
+
+        InitializeComponent()
+        ' Only the columns added in LoadStrukturDokumente are shown. They bind by property name
+        ' ("bezeichnung", "AZ", "tooltip").
+        dgDokUebersicht.AutoGenerateColumns = False
+
+        m_HID = HID
+        m_CatID = CatID
+        m_WID = WID
+        m_pluginmanager = pluginmanager
+        m_ds = ds
+
+
+        ' The columns have to exist before LoadDaten assigns the DataSource, or the grid binds
+        ' with no visible columns.
+        LoadStrukturDokumente()
+        LoadDaten()
+
+        ' Save stays disabled until a cell in an editable text column is clicked.
+        cmdSave.Enabled = False
+        AddHandler dgDokUebersicht.CellContentClick, AddressOf dgDokUebersicht_CellContentClick
+    End Sub
+
+    Private Sub LoadStrukturDokumente()
+        Try
+            Call ISH.BLL.FMCommon.AddImageColumnToDG(dgDokUebersicht, "colShow", My.Resources.search, 25)
+
+            Call ISH.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colDokname", "Dokument", "bezeichnung", 200, 100, DataGridViewAutoSizeColumnsMode.Fill)
+            Call ISH.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colAZ", "AZ", "AZ", 200, 60, DataGridViewAutoSizeColumnsMode.None)
+            Call ISH.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colKurzinfo", "Kurzinfo", "tooltip", 250, 100, DataGridViewAutoSizeColumnsMode.None)
+
+            Call ISH.BLL.FMCommon.AddDeleteColumnToDG(dgDokUebersicht)
+
+        Catch ex As Exception
+            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler beim Laden der Struktur " & ex.Message, ex)
+        End Try
+
+    End Sub
+
+
+    Private Sub LoadDaten()
+        Try
+
+            Dim m_pfad As String = System.IO.Path.Combine(ISH.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
+
+
+            m_dt = ISH.BLL.FMDocuments.SelectDocuments(m_ds, DocumentHelper.DocumentKeyType.Individual, m_HID)
+            dgDokUebersicht.DataSource = m_dt
+
+
+        Catch ex As Exception
+            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler beim Laden der Daten " & ex.Message, ex)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Buttons"
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
+        Try
+            ' Produces category strings that end in ";". For example, CatID 5 and WID 12 give "5;"
+            ' and "5,12;".
+            Dim j As New ISH.BLL.Documents.FDocAdd(m_ds, LROOESecurityProvider.CurrentUser, m_CatID & ";", m_CatID & "," & m_WID & ";", "")
+            If j.ShowDialog() = DialogResult.OK Then
+
+                Dim docuemnt As ISH.BLL.Documents.Document = j.Document
+                docuemnt.KeyType = DocumentHelper.DocumentKeyType.Individual
+                docuemnt.Key = m_HID
+                ' Dashes in the key become folder levels. For example, "A-B" becomes root\A\B,
+                ' using the default root when the property is unset.
+                docuemnt.RootFolder = System.IO.Path.Combine(ISH.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
+
+
+                Call DocumentHelper.AddDocument(docuemnt, m_ds, m_pluginmanager, LROOESecurityProvider.CurrentUser.ID)
+
+                ' This replaces m_dt, so unsaved grid edits are discarded.
+                LoadDaten()
+
+
+            End If
+        Catch ex As Exception
+            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+        End Try
+    End Sub
+
+    Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
+        Dim sql As String
+
+        Try
+
+            ' Only rows in the Modified state are written. Rows in any other state are skipped.
+            For Each dt As DataRow In m_dt.Rows
+                If dt.RowState = DataRowState.Modified Then
+
+                    ' Apostrophes are doubled so that a title or note containing one does not end
+                    ' the SQL string literal early. The same id value keys both t_doc_ext.docid
+                    ' and ixdoc.id.
+                    sql = "update t_doc_ext set bezeichnung='" & Convert.ToString(dt("bezeichnung")).Replace("'", "''") & "',az='" & Convert.ToString(dt("az")).Replace("'", "''") & "' where docid=" & dt("id")
+                    m_ds.ExcecuteNonQuery(sql)
+
+                    sql = "update ixdoc set tooltip ='" & Convert.ToString(dt("tooltip")).Replace("'", "''") & "' where id=" & dt("id")
+                    m_ds.ExcecuteNonQuery(sql)
+
+                End If
+            Next
+
+            ' This message is shown even when no row was modified.
+            MsgBox("Daten erfolgreich gespeichert.", MsgBoxStyle.Information)
+            cmdSave.Enabled = False
+
+        Catch ex As Exception
+            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Datagrid"
+
+    Private Sub dgDokUebersicht_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgDokUebersicht.CellClick
+        Try
+            Select Case dgDokUebersicht.Columns(e.ColumnIndex).Name
+                Case "colDokname", "colAZ", "colKurzinfo"
+                    cmdSave.Enabled = True
+                Case Else
+
+            End Select
+        Catch ex As Exception
+            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+        End Try
+    End Sub
+
+
+#End Region
+
+
+End Class

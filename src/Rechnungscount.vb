@@ -1,0 +1,35 @@
+Public Class Rechnungscount
+
+    Private m_rechcnt As Integer = 101
+
+    Public Sub New(rechnt As Integer)
+
+        ' Dieser Aufruf ist für den Designer erforderlich.
+        InitializeComponent()
+        m_rechcnt = rechnt
+        ' Values outside the box's range of 101 to 1000 make NumericUpDown throw
+        ' ArgumentOutOfRangeException here.
+        NumericUpDown1.Value = m_rechcnt
+        ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
+
+    End Sub
+
+
+    Public Property RechCnt As Integer
+        Get
+            Return m_rechcnt
+        End Get
+        Set(value As Integer)
+            m_rechcnt = value
+        End Set
+    End Property
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+
+    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
+        ' Keeps RechCnt equal to the box, so the caller reads the chosen number after Close.
+        RechCnt = CInt(NumericUpDown1.Value)
+    End Sub
+End Class
