@@ -9,6 +9,6 @@ Imports RKVViewSelection.ISHBL
 Imports SelectionbyTreeview = RKVViewSelection.ISHBL.clsISHBL.SelectionbyTreeview
 
 Partial Public Class EVMMain
-    Inherits ISH.PlugInLib.AbstractPlugInUC
+    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
 
 End Class

@@ -1,5 +1,5 @@
 Partial Class EVMMain
-    Inherits ISH.PlugInLib.AbstractPlugInUC
+    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
@@ -37,9 +37,10 @@ Partial Class EVMMain
     Friend WithEvents AddPersonTermin As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddBegleitpersonTermin As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddPersonenUnterkunft As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents hlp As ISH.BLL.ISHHelpProvider
+    Friend WithEvents hlp As TORTERIO.BLL.TORTERIOHelpProvider
     Friend WithEvents CDayUsersecToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ISHkleineSchriftToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents trvSchulung As ISH.ISH_TreeView
+    Friend WithEvents trvSchulung As TORTERIO.TORTERIO_TreeView
     Friend WithEvents btnSaveView As System.Windows.Forms.Button
+    Friend WithEvents colZuw As System.Windows.Forms.DataGridViewButtonColumn
 End Class

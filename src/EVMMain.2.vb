@@ -1,11 +1,11 @@
-Imports ISH.PlugInLib
-Imports ISH.XMLStructure
-Imports ISH.XMLStructure.BaseDocuments
-Imports ISH.BLL
-Imports ISH.BLL.LROOE
+Imports TORTERIO.PlugInLib
+Imports TORTERIO.XMLStructure
+Imports TORTERIO.XMLStructure.BaseDocuments
+Imports TORTERIO.BLL
+Imports TORTERIO.BLL.DRARALIO
 Imports System.Windows.Forms
-Imports ISH.BLL.FMCommon
-Imports ISH.Listview
+Imports TORTERIO.BLL.FMCommon
+Imports TORTERIO.Listview
 Imports System.ComponentModel
 Imports PresentationFramework
 Imports System.Xaml
@@ -16,7 +16,7 @@ Imports Secure.Interface
 Partial Public Class EVMMain
     Inherits AbstractPlugInUC
 
-    Private m_ReportWindows As New Dictionary(Of Guid, ISH.BLL.LROOE.FReports)
+    Private m_ReportWindows As New Dictionary(Of Guid, TORTERIO.BLL.DRARALIO.FReports)
 
     Private m_IstExternerVortragender As Boolean = False
 
@@ -38,7 +38,7 @@ Partial Public Class EVMMain
 
     ''' <summary>
     ''' The value is stored in a Shared field, so every instance sees the last selection passed in.
-    ''' The setter assigns an Object to an ISHHashArrayList field, so a value of another type fails
+    ''' The setter assigns an Object to a TORTERIOHashArrayList field, so a value of another type fails
     ''' at runtime.
     ''' </summary>
     Public Shared Property SelElements As Object
@@ -57,7 +57,7 @@ Partial Public Class EVMMain
         ' The policy must be set before LoadBerechtigung and LoadTree, which both read GroupLevel
         ' and AllowWrite. InitializeComponent must also run first, because LoadBerechtigung hides
         ' controls it creates.
-        m_SecPolicy = LROOESecurityProvider.GetInheritedSecPolicy(ProvidedName)
+        m_SecPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicy(ProvidedName)
         m_ds = XMLProject.ActiveProject.GetDataSource(My.Settings.DataSource)
         ' Columns are added explicitly by the LoadStruktur methods. Auto-generation would add a
         ' column for every field of the bound data.
@@ -71,14 +71,14 @@ Partial Public Class EVMMain
         ' The trailing ";" is part of the key. LoadTree shows a course to a user above level 100
         ' only when "kursverantwortlicher" equals this string exactly. For example, PNR 4711
         ' becomes "4711;" and matches only a field holding exactly "4711;".
-        m_pnrKursVerantwortlicher = FMCommon.GetPNRbyUID(m_ds, LROOESecurityProvider.CurrentUser.ID) & ";"
+        m_pnrKursVerantwortlicher = FMCommon.GetPNRbyUID(m_ds, DRARALIOSecurityProvider.CurrentUser.ID) & ";"
 
     End Sub
 
     Private Sub FLMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' The setting defaults to False when the property is missing.
-        m_CdayMode = ISH.PropertyService.Get(Of Boolean)("RKKView.Eventmanagement.CDayMode", False)
+        m_CdayMode = TORTERIO.PropertyService.Get(Of Boolean)("RKKView.Eventmanagement.CDayMode", False)
 
         LoadHeader()
 
@@ -239,12 +239,12 @@ Partial Public Class EVMMain
             Next dr
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Befüllen des Trees " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Befüllen des Trees " & ex.Message, ex)
         End Try
 
     End Sub
 
-    Public Overrides Sub SelectedGraphElementsChanged(ByVal Elements As ISH.ISHCollections.ISHHashArrayList)
+    Public Overrides Sub SelectedGraphElementsChanged(ByVal Elements As TORTERIO.TORTERIOCollections.TORTERIOHashArrayList)
 
         SelElements = Elements
 
@@ -253,7 +253,7 @@ Partial Public Class EVMMain
         Try
             FMEventmanagement.SetInAktivByDate(m_ds)
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim inaktiv setzen " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim inaktiv setzen " & ex.Message, ex)
         End Try
 
     End Sub
@@ -324,11 +324,11 @@ Partial Public Class EVMMain
             LoadBerechtigung()
 
             ' View laden
-            FMWPFLayer.ApplyListenansicht(m_ds, ProvidedName, "Uebersicht", LROOESecurityProvider.CurrentUser.ID, dgAnzeige)
+            FMWPFLayer.ApplyListenansicht(m_ds, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, dgAnzeige)
 
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler " & ex.Message, ex)
         End Try
     End Sub
 
@@ -398,6 +398,7 @@ Partial Public Class EVMMain
                 'Termin (Nodelevel2) laden und Teilnehmer anzeigen
                 Dim drTermin As DataRow = trvSchulung.SelectedNode.Tag
                 m_terminid = drTermin.Item("autoid")
+                m_kursid = drTermin.Item("kursid")
 
                 Dim strAddedDates As String = FMEventmanagement.GetAddedDatesToTermin(m_ds, drTermin.Item("autoid"))
                 ' A non-empty result switches the grid to the layout that merges the imported
@@ -436,7 +437,7 @@ Partial Public Class EVMMain
 
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Selektieren des Knoten " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Selektieren des Knoten " & ex.Message, ex)
         End Try
 
 
@@ -451,7 +452,7 @@ Partial Public Class EVMMain
             AddLinkColumnToDG(dgAnzeige, "colDokumente", "", "dokumente", 150)
             AddCheckboxColumnToDG(dgAnzeige, "colCHKOeffentlich", "Öffentlich", "isoeffentlich", 70, DataGridViewAutoSizeColumnsMode.None, False)
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Kurse " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Kurse " & ex.Message, ex)
         End Try
 
     End Sub
@@ -484,7 +485,7 @@ Partial Public Class EVMMain
             AddCheckboxColumnToDG(dgAnzeige, "colCHKOeffentlichTermin", "Öffentlich", "isoeffentlich", 70, DataGridViewAutoSizeColumnsMode.None, False)
             AddTextboxColumnToDG(dgAnzeige, "colKursAutoId", "Kursautoid", "autoidKurs", DOC_WID_PERSDOC, DOC_WID_PERSDOC, DataGridViewAutoSizeColumnsMode.None, , False)
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Struktur " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Struktur " & ex.Message, ex)
         End Try
 
     End Sub

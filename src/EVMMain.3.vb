@@ -1,13 +1,13 @@
-Imports ISH
-Imports ISH.ClientInterfaces
-Imports ISH.PlugInLib
-Imports ISH.XMLStructure
-Imports ISH.BLL
+Imports TORTERIO
+Imports TORTERIO.ClientInterfaces
+Imports TORTERIO.PlugInLib
+Imports TORTERIO.XMLStructure
+Imports TORTERIO.BLL
 Imports System.Data.OleDb
-Imports ISH.PropertyService
+Imports TORTERIO.PropertyService
 
 Partial Public Class EVMMain
-    Inherits ISH.PlugInLib.AbstractPlugInUC
+    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
 
     Private Sub LoadStrukturTeilnehmer()
         Try
@@ -59,7 +59,7 @@ Partial Public Class EVMMain
             FMCommon.AddTextboxColumnToDG(dgAnzeige, "colAZ", "AZ", "AZ", 30, 120, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             ' The saved list view for this user is applied only after all columns exist, so it can
             ' reach every column defined above.
-            FMWPFLayer.ApplyListenansicht(m_ds, ProvidedName, "Uebersicht", LROOESecurityProvider.CurrentUser.ID, dgAnzeige)
+            FMWPFLayer.ApplyListenansicht(m_ds, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, dgAnzeige)
         Catch ex As Exception
             LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Struktur Teilnehmer " + ex.Message, ex)
         End Try
@@ -271,7 +271,7 @@ Partial Public Class EVMMain
     ''' <summary>
     ''' This uses the data source passed in, not m_ds.
     ''' </summary>
-    Private Sub LoadDatenSessionEdit(ByVal ds As ISHDataSource, ByVal terminid As Integer, ByVal TagId As Integer)
+    Private Sub LoadDatenSessionEdit(ByVal ds As TORTERIODataSource, ByVal terminid As Integer, ByVal TagId As Integer)
 
         Dim tb As DataTable = FMEventmanagement.GetSessionListe(ds, terminid, TagId)
 

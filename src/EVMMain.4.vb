@@ -149,7 +149,7 @@ Partial Public Class EVMMain
                         If Not IsDBNull(rowView("cntAngemeldete")) Then
                             cntAngemeldete = CInt(rowView("cntAngemeldete"))
                         End If
-                        Dim frmZU As TORTERIO.BLL.FZuweisung = New TORTERIO.BLL.FZuweisung(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), cntAngemeldete, CInt((rowView("teilnehmermax"))))
+                        Dim frmZU As FZuweisung = New FZuweisung(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), cntAngemeldete, CInt((rowView("teilnehmermax"))))
                         frmZU.StartPosition = FormStartPosition.CenterParent
                         frmZU.ShowDialog()
                         ' Course dates, person overview and waiting list are reloaded whatever the
@@ -158,7 +158,7 @@ Partial Public Class EVMMain
                         LoadDatenPersUebersicht()
                         LoadDatenWarteliste()
                     ElseIf dgAnzeige.Columns(e.ColumnIndex).Name = "colZuweisungen" Then
-                        Dim frmZUUebersicht As TORTERIO.BLL.FUebersichtZuw = New TORTERIO.BLL.FUebersichtZuw(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), m_pluginmanager)
+                        Dim frmZUUebersicht As FUebersichtZuw = New FUebersichtZuw(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), m_pluginmanager)
                         frmZUUebersicht.StartPosition = FormStartPosition.CenterParent
                         frmZUUebersicht.ShowDialog()
                         LoadDatenTermin(CInt(rowView("autoidkurs")))

@@ -1,7 +1,7 @@
-Imports ish.Utilites.Clipboard
+Imports TORTERIO.Utilites.Clipboard
 
 Partial Public Class EVMMain
-    Inherits ISH.PlugInLib.AbstractPlugInUC
+    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
 
 #Region "cmenu"
 
@@ -9,9 +9,9 @@ Partial Public Class EVMMain
 
         Try
             Dim s As String = ""
-            Dim strReportPath As String = IO.Path.Combine(ISH.PlugInLib.PlugInManager.AppDataPath, "Templates")
+            Dim strReportPath As String = IO.Path.Combine(TORTERIO.PlugInLib.PlugInManager.AppDataPath, "Templates")
             Dim arquox8() As String
-            Dim strSaveP As String = ISH.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathRechnung", "D:\tmp\Schulungen")
+            Dim strSaveP As String = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathRechnung", "D:\tmp\Schulungen")
             s += "Beginn Ausgabe" + vbCrLf
             s += "Vorlagepfad: " + strReportPath + vbCrLf
             s += "Speicherpfad: " + strSaveP + vbCrLf
@@ -21,7 +21,7 @@ Partial Public Class EVMMain
             ' Only files whose name starts with today's date prefix count toward numbering. With
             ' none, numbering starts at 101. A missing folder throws here and aborts the whole
             ' run.
-            arquox8 = IO.Directory.GetFiles(strSaveP, (ISH.BLL.FMCommon.ToX8Date(Now) + "*"))
+            arquox8 = IO.Directory.GetFiles(strSaveP, (TORTERIO.BLL.FMCommon.ToX8Date(Now) + "*"))
 
             Dim filename As String
 
@@ -68,10 +68,10 @@ Partial Public Class EVMMain
                         fn = fn.Replace("/", "_").Replace("\", "_")
 
                         Dim tr As DataRow
-                        tr = ISH.BLL.FMEventmanagement.GetTerminByTerminAutoid(m_ds, CInt(rv.Item("terminid")))
+                        tr = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(m_ds, CInt(rv.Item("terminid")))
                         ' The read-back above takes exactly three digits after the date, so
                         ' numbering stays consistent only while rCount is between 100 and 999.
-                        Dim p1 As String = ISH.BLL.FMCommon.ToX8Date(Now) + CStr(rCount)
+                        Dim p1 As String = TORTERIO.BLL.FMCommon.ToX8Date(Now) + CStr(rCount)
                         Dim f1 As String = strReportPath + "\Rechnung.dotx"
 
 
@@ -119,7 +119,7 @@ Partial Public Class EVMMain
 
 
                         Dim sEmail As String = ""
-                        sEmail = ISH.BLL.FMCommon.GetEmailFromPNR(m_ds, rv.Item("PNR"), False, "")
+                        sEmail = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, rv.Item("PNR"), False, "")
                         ' Precedence is the invoice email first, then the person's email from the
                         ' PNR, otherwise empty.
                         If Not IsDBNull(rv.Item("Rechnungsemail")) AndAlso rv.Item("Rechnungsemail").ToString() <> "" Then
@@ -132,7 +132,7 @@ Partial Public Class EVMMain
                         objDoc.Bookmarks.Item("TitelTeilnehmer").Range.Text = ""
                         objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = rv.Item("ident")
                         objDoc.Bookmarks.Item("Titel2Teilnehmer").Range.Text = ""
-                        Dim von As String = ISH.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminvon"))) & " - " & ISH.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminBis")))
+                        Dim von As String = TORTERIO.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminvon"))) & " - " & TORTERIO.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminBis")))
                         objDoc.Bookmarks.Item("NameKurs").Range.Text = tr.Item("KursKurzbezeichnung") & "   -   " & von
                         ' Always two decimal places.
                         objDoc.Bookmarks.Item("Kosten").Range.Text = FormatNumber(rv.Item("preis"), 2)
@@ -161,12 +161,12 @@ Partial Public Class EVMMain
             If s <> String.Empty Then
 
 
-                ISH.BLL.FMCommon.ShowMeldungsFenster(s, 800, 600, "Information Bestätigungen")
+                TORTERIO.BLL.FMCommon.ShowMeldungsFenster(s, 800, 600, "Information Bestätigungen")
 
             End If
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Bestätigungen drucken " + vbNewLine + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Bestätigungen drucken " + vbNewLine + ex.Message, ex)
         End Try
 
     End Sub
@@ -179,7 +179,7 @@ Partial Public Class EVMMain
 
             Next
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Zuweisen " + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Zuweisen " + ex.Message, ex)
         End Try
     End Sub
 
@@ -193,7 +193,7 @@ Partial Public Class EVMMain
             Next
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Zuweisen " + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Zuweisen " + ex.Message, ex)
         End Try
     End Sub
 
@@ -219,7 +219,7 @@ Partial Public Class EVMMain
 
             If s <> String.Empty Then
 
-                Dim m As String = ISH.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
+                Dim m As String = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
 
                 If m <> String.Empty Then
 
@@ -231,7 +231,7 @@ Partial Public Class EVMMain
                 End If
             End If
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Versenden der EMails(AN) " + vbNewLine + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Versenden der EMails(AN) " + vbNewLine + ex.Message, ex)
         End Try
     End Sub
 
@@ -251,7 +251,7 @@ Partial Public Class EVMMain
 
         If s <> String.Empty Then
 
-            Dim m As String = ISH.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
+            Dim m As String = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
 
             If m <> String.Empty Then
 
@@ -277,7 +277,7 @@ Partial Public Class EVMMain
 
         If s <> String.Empty Then
 
-            Dim m As String = ISH.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
+            Dim m As String = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
 
             If m <> String.Empty Then
 
@@ -303,11 +303,11 @@ Partial Public Class EVMMain
 
         If s <> String.Empty Then
 
-            Dim m As String = ISH.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
+            Dim m As String = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, s, False, "")
 
             If m <> String.Empty Then
 
-                ISH.Utilites.Clipboard.SetText(m)
+                TORTERIO.Utilites.Clipboard.SetText(m)
                 MsgBox("Daten wurden in die Zwischenablage kopiert", MsgBoxStyle.Information)
             End If
         End If
@@ -320,8 +320,8 @@ Partial Public Class EVMMain
     Private Sub cmdVerwaltung_Click(sender As System.Object, e As System.EventArgs) Handles cmdVerwaltung.Click
         ' An empty string here means no path is set yet. Invoice creation falls back to its own
         ' default path instead.
-        tbPfadBestaetigung.Text = ISH.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", "")
-        tbPfadRechnung.Text = ISH.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathRechnung", "")
+        tbPfadBestaetigung.Text = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", "")
+        tbPfadRechnung.Text = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathRechnung", "")
 
         ' The constant is reused as a 10/10 pixel offset for the menu relative to the clicked
         ' control.
@@ -333,10 +333,10 @@ Partial Public Class EVMMain
 
             Dim fBD As FolderBrowserDialog = New FolderBrowserDialog()
             fBD.ShowDialog()
-            ISH.PropertyService.Set(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", fBD.SelectedPath)
-            ISH.PropertyService.Save()
+            TORTERIO.PropertyService.Set(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", fBD.SelectedPath)
+            TORTERIO.PropertyService.Save()
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler bei der Pfadauswahl " + vbNewLine + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler bei der Pfadauswahl " + vbNewLine + ex.Message, ex)
         End Try
     End Sub
 
@@ -345,10 +345,10 @@ Partial Public Class EVMMain
 
             Dim fBD As FolderBrowserDialog = New FolderBrowserDialog()
             fBD.ShowDialog()
-            ISH.PropertyService.Set(Of String)("RKVView.Eventmanagement.SavePathRechnung", fBD.SelectedPath)
-            ISH.PropertyService.Save()
+            TORTERIO.PropertyService.Set(Of String)("RKVView.Eventmanagement.SavePathRechnung", fBD.SelectedPath)
+            TORTERIO.PropertyService.Save()
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler bei der Pfadauswahl " + vbNewLine + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler bei der Pfadauswahl " + vbNewLine + ex.Message, ex)
         End Try
     End Sub
 
@@ -361,7 +361,7 @@ Partial Public Class EVMMain
             diag.Text = "Kalenderansicht"
             diag.Show()
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), " " + vbNewLine + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), " " + vbNewLine + ex.Message, ex)
         End Try
 
     End Sub
@@ -372,12 +372,12 @@ Partial Public Class EVMMain
         Try
             Dim pnummern As String() = {"000000-000-000"}
 
-            Dim reportpath As String = ISH.PlugInLib.PlugInManager.ReportsPath
+            Dim reportpath As String = TORTERIO.PlugInLib.PlugInManager.ReportsPath
 
 
-            Dim r As New ISH.BLL.LROOE.FReports(reportpath, "EVMDirekt", pnummern, m_ds.Connection, "", LROOESecurityProvider.CurrentUser.Name, ISH.BLL.LROOE.ReportWindowStyle.WindowedValue0, 0)
+            Dim r As New TORTERIO.BLL.DRARALIO.FReports(reportpath, "EVMDirekt", pnummern, m_ds.Connection, "", DRARALIOSecurityProvider.CurrentUser.Name, TORTERIO.BLL.DRARALIO.ReportWindowStyle.WindowedValue0, 0)
 
-            r.Filter = ISH.BLL.LROOE.FReports.FilterScope.NoFilter
+            r.Filter = TORTERIO.BLL.DRARALIO.FReports.FilterScope.NoFilter
             r.SelectedReport = "Anwenderseminar_Gutschein_2024"
             r.SelectReportEnabled = False
 
@@ -390,7 +390,7 @@ Partial Public Class EVMMain
             r.RunReport()
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Gutscheine drucken " + vbNewLine + ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Gutscheine drucken " + vbNewLine + ex.Message, ex)
         End Try
     End Sub
 #End Region

@@ -334,7 +334,29 @@ Partial Public Class EVMMain
 #End Region
 
     Private Sub LoadContextMenu()
-
+        Try
+            ' One item per date of the course (m_kursid) and one per hotel; the item's Tag
+            ' carries the id that AddPersonToTermin, AddBegleitpersontoTermin and AddPersonenToHotel read.
+            AddPersonTermin.DropDownItems.Clear()
+            AddBegleitpersonTermin.DropDownItems.Clear()
+            AddPersonenUnterkunft.DropDownItems.Clear()
+            For Each dr As DataRow In GetTermineByKursID(m_ds, m_kursid, chkAktivTermin.Checked, -1, False, False).Rows
+                Dim sText As String = dr("terminbeschreibung") & " / " & DateToString(dr("terminvon")) & " / " & dr("seminarort")
+                Dim miPerson As New ToolStripMenuItem(sText) With {.Tag = dr("autoid")}
+                Dim miBegleitung As New ToolStripMenuItem(sText) With {.Tag = dr("autoid")}
+                AddHandler miPerson.Click, AddressOf AddPersonToTermin
+                AddHandler miBegleitung.Click, AddressOf AddBegleitpersontoTermin
+                AddPersonTermin.DropDownItems.Add(miPerson)
+                AddBegleitpersonTermin.DropDownItems.Add(miBegleitung)
+            Next
+            For Each dr As DataRow In LoadHotelCombo(m_ds).Rows
+                Dim miHotel As New ToolStripMenuItem(dr("Name").ToString) With {.Tag = dr("LiegID")}
+                AddHandler miHotel.Click, AddressOf AddPersonenToHotel
+                AddPersonenUnterkunft.DropDownItems.Add(miHotel)
+            Next
+        Catch ex As Exception
+            LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden des Kontextmenüs " & vbNewLine & ex.Message, ex)
+        End Try
     End Sub
 
 #End Region

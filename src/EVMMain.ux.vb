@@ -141,6 +141,94 @@ Partial Public Class EVMMain
 
     End Function
 
+    Private Sub cmnuBestaetigungWord_Click(sender As Object, e As EventArgs) Handles cmnuBestaetigungWord.Click, cmnuBestaetigungPDF.Click
+        Try
+            Dim tReturnMessage As String = ""
+            Dim tfilepfad As String = IO.Path.Combine(TORTERIO.PlugInLib.PlugInManager.AppDataPath, "Templates")
+            Dim tFileSavePfad As String = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", "D:\tmp\Schulungen")
+            ' As with the cancellation, the sender's Name decides between Word and PDF.
+            Dim bPDF As Boolean = sender.name = "cmnuBestaetigungPDF"
+            tReturnMessage &= "Beginn Ausgabe" & vbCrLf
+            tReturnMessage &= "Vorlagepfad: " & tfilepfad & vbCrLf
+            tReturnMessage &= "Speicherpfad: " & tFileSavePfad & vbCrLf
+            For Each row As DataGridViewRow In dgAnzeige.Rows
+                If row.Cells("colCHK").Value = True Then
+                    Dim drv As DataRowView = row.DataBoundItem
+                    Try
+                        Dim tSaveFilePfad As String = GetSaveFilePfad(drv, tFileSavePfad)
+                        Select Case TORTERIO.PropertyService.Get(Of String)("RKVView.Costumer", "TORTERIO")
+                            Case "TORTERIO"
+                                BestaetigungTORTERIO(tfilepfad, tSaveFilePfad, tReturnMessage, drv, tFileSavePfad, bPDF, "pdf")
+                            Case "DRARALIO"
+                                BestaetigungDRARALIO(tfilepfad, tSaveFilePfad, tReturnMessage, drv, tFileSavePfad, bPDF, "pdf")
+                            Case "LORVEMEX"
+                            Case Else
+                                tReturnMessage &= "Es ist kein korrekter Kundenname im ConfigFile eingestellt." & vbCrLf
+                        End Select
+                    Catch ex As Exception
+                        MsgBox(ex.Message)
+                    End Try
+                End If
+            Next
+            TORTERIO.BLL.FMCommon.ShowMeldungsFenster(tReturnMessage, 800, 600, "Information Bestätigungen")
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Schreiben der Bestätigung " & vbCrLf & ex.Message, ex)
+        End Try
+    End Sub
+
+    Private Function BestaetigungTORTERIO(sTemplatePfad As String, sSaveFilePfad As String, ByRef sMeldung As String, drv As DataRowView, sSavePfad As String, bPDF As Boolean, sFormat As String) As Boolean
+        Return BestaetigungSchreiben(Path.Combine(sTemplatePfad, "Bestaetigung_TORTERIO.dotx"), sSaveFilePfad, sMeldung, drv, sSavePfad, bPDF, sFormat)
+    End Function
+
+    Private Function BestaetigungDRARALIO(sTemplatePfad As String, sSaveFilePfad As String, ByRef sMeldung As String, drv As DataRowView, sSavePfad As String, bPDF As Boolean, sFormat As String) As Boolean
+        Return BestaetigungSchreiben(Path.Combine(sTemplatePfad, "Bestaetigung_DRARALIO.dotx"), sSaveFilePfad, sMeldung, drv, sSavePfad, bPDF, sFormat,
+                                     "TitelTeilnehmer", drv("Titel").ToString.TrimEnd, "Titel2Teilnehmer", drv("Titel2").ToString, "AZ", drv("AZ").ToString, "Abteilung", drv("dstnrzk").ToString)
+    End Function
+
+    Private Function BestaetigungISHCDay(sTemplatePfad As String, sSaveFilePfad As String, ByRef sMeldung As String, drv As DataRowView, sSavePfad As String, bPDF As Boolean, sFormat As String) As Boolean
+        Return BestaetigungSchreiben(Path.Combine(sTemplatePfad, "Bestaetigung_CDay.dotx"), sSaveFilePfad, sMeldung, drv, sSavePfad, bPDF, sFormat, "Firma", drv("Rechnungsfirma").ToString)
+    End Function
+
+    ''' <summary>
+    ''' Copies the template to sSaveFilePfad and fills its bookmarks (DatumShort, NameTeilnehmer,
+    ''' NameKurs, DatumKurs, Ort, then the name/value pairs of Zusatz). Without bPDF the Word copy
+    ''' is saved; with bPDF it is exported into sSavePfad as "name.sFormat" and removed again.
+    ''' </summary>
+    Private Function BestaetigungSchreiben(sTemplate As String, sSaveFilePfad As String, ByRef sMeldung As String, drv As DataRowView, sSavePfad As String, bPDF As Boolean, sFormat As String, ParamArray Zusatz() As String) As Boolean
+        Try
+            If IO.File.Exists(sSaveFilePfad) Then
+                sMeldung &= "Speichern NICHT möglich da es das Dokument bereits gibt. " & sSaveFilePfad & vbCrLf
+                Return False
+            End If
+            IO.File.Copy(sTemplate, sSaveFilePfad)
+            Dim termindr As DataRow = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(Me.m_ds, drv("terminid"))
+            Dim objWord As Object = CreateObject("Word.Application")
+            Dim objDoc As Object = objWord.Documents.Open(sSaveFilePfad)
+            objDoc.Bookmarks.Item("DatumShort").Range.Text = Now.ToShortDateString
+            objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = drv("ident").ToString
+            objDoc.Bookmarks.Item("NameKurs").Range.Text = termindr("KursLangbezeichnung").ToString
+            objDoc.Bookmarks.Item("DatumKurs").Range.Text = CDate(termindr("terminvon")).ToString("dd.MM.yyyy") & " - " & CDate(termindr("terminBis")).ToString("dd.MM.yyyy")
+            objDoc.Bookmarks.Item("Ort").Range.Text = termindr("seminarort").ToString
+            For i As Integer = 0 To Zusatz.Length - 2 Step 2
+                objDoc.Bookmarks.Item(Zusatz(i)).Range.Text = Zusatz(i + 1)
+            Next
+            Dim sPDFPfad As String = Path.Combine(sSavePfad, Path.GetFileNameWithoutExtension(sSaveFilePfad) & "." & sFormat)
+            If bPDF Then
+                objDoc.ExportAsFixedFormat(sPDFPfad, 17)
+            Else
+                objDoc.Save()
+            End If
+            objDoc.Close()
+            objWord.Quit()
+            If bPDF Then IO.File.Delete(sSaveFilePfad)
+            sMeldung &= "Die Bestätigung wurde gespeichert. " & If(bPDF, sPDFPfad, sSaveFilePfad) & vbCrLf
+            Return True
+        Catch ex As Exception
+            sMeldung &= "Fehler bei der Bestätigung " & sSaveFilePfad & ": " & ex.Message & vbCrLf
+            Return False
+        End Try
+    End Function
+
     Private Sub TeilnehmerlisteAusdruckenToolStripMenuItem_Click(sender As Object, e As EventArgs)
 
     End Sub

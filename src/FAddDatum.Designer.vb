@@ -30,7 +30,7 @@ Partial Class FAddDatum
         Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.dgDokumente = New ISH.ISH_DataGridView()
+        Me.dgDokumente = New TORTERIO.TORTERIO_DataGridView()
         Me.cmdAdd = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -71,7 +71,7 @@ Partial Class FAddDatum
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
         Me.TableLayoutPanel1.SetColumnSpan(Me.Panel2, 2)
         Me.Panel2.Location = New System.Drawing.Point(3, 33)
         Me.Panel2.Name = "Panel2"
@@ -166,6 +166,6 @@ Partial Class FAddDatum
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
     Friend WithEvents cmdAdd As Button
     Friend WithEvents cmdClose As Button
-    Friend WithEvents dgDokumente As ISH.ISH_DataGridView
+    Friend WithEvents dgDokumente As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents Panel2 As Panel
 End Class

@@ -1,10 +1,10 @@
-Imports ISH.BLL
-Imports ISH.XMLStructure
-Imports ISH
+Imports TORTERIO.BLL
+Imports TORTERIO.XMLStructure
+Imports TORTERIO
 
 Public Class FAddDatum
 
-    Dim m_ds As ISHDataSource
+    Dim m_ds As TORTERIODataSource
     Dim m_KursID As Integer
     Dim m_TerminID As Integer
     ''' <summary>
@@ -13,7 +13,7 @@ Public Class FAddDatum
     ''' </summary>
     Dim m_DialogResult As DialogResult = DialogResult.Cancel
 
-    Public Sub New(ds As ISHDataSource, KursID As Integer, TerminID As Integer)
+    Public Sub New(ds As TORTERIODataSource, KursID As Integer, TerminID As Integer)
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()

@@ -31,7 +31,7 @@ Partial Class FDokumentOhneRKVID
         Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle7 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FDokumentOhneRKVID))
-        Me.dgDokUebersicht = New ISH.ISH_DataGridView()
+        Me.dgDokUebersicht = New TORTERIO.TORTERIO_DataGridView()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.cmdAdd = New System.Windows.Forms.Button()
         Me.cmdSave = New System.Windows.Forms.Button()
@@ -137,7 +137,7 @@ Partial Class FDokumentOhneRKVID
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents dgDokUebersicht As ISH.ISH_DataGridView
+    Friend WithEvents dgDokUebersicht As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents cmdAdd As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button

@@ -1,15 +1,15 @@
-Imports ISH.XMLStructure
-Imports ISH.BLL
-Imports ISH.PlugInLib
-Imports ISH.BLL.Documents.DocumentHelper
-Imports ISH.BLL.Documents
+Imports TORTERIO.XMLStructure
+Imports TORTERIO.BLL
+Imports TORTERIO.PlugInLib
+Imports TORTERIO.BLL.Documents.DocumentHelper
+Imports TORTERIO.BLL.Documents
 
 Public Class FDokumentOhneRKVID
 
 
 #Region "Deklarationen"
 
-    Dim m_ds As ISHDataSource
+    Dim m_ds As TORTERIODataSource
 
     Dim m_HID As String
     Dim m_CatID As Integer
@@ -21,7 +21,7 @@ Public Class FDokumentOhneRKVID
 
 #Region "Form Events"
 
-    Public Sub New(ByVal ds As ISHDataSource, ByVal HID As String, ByVal CatID As Integer, WID As Integer, pluginmanager As PlugInManager)
+    Public Sub New(ByVal ds As TORTERIODataSource, ByVal HID As String, ByVal CatID As Integer, WID As Integer, pluginmanager As PlugInManager)
 
         InitializeComponent()
         ' Only the columns added in LoadStrukturDokumente are shown. They bind by property name
@@ -47,16 +47,16 @@ Public Class FDokumentOhneRKVID
 
     Private Sub LoadStrukturDokumente()
         Try
-            Call ISH.BLL.FMCommon.AddImageColumnToDG(dgDokUebersicht, "colShow", My.Resources.search, 25)
+            Call TORTERIO.BLL.FMCommon.AddImageColumnToDG(dgDokUebersicht, "colShow", My.Resources.search, 25)
 
-            Call ISH.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colDokname", "Dokument", "bezeichnung", 200, 100, DataGridViewAutoSizeColumnsMode.Fill)
-            Call ISH.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colAZ", "AZ", "AZ", 200, 60, DataGridViewAutoSizeColumnsMode.None)
-            Call ISH.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colKurzinfo", "Kurzinfo", "tooltip", 250, 100, DataGridViewAutoSizeColumnsMode.None)
+            Call TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colDokname", "Dokument", "bezeichnung", 200, 100, DataGridViewAutoSizeColumnsMode.Fill)
+            Call TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colAZ", "AZ", "AZ", 200, 60, DataGridViewAutoSizeColumnsMode.None)
+            Call TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgDokUebersicht, "colKurzinfo", "Kurzinfo", "tooltip", 250, 100, DataGridViewAutoSizeColumnsMode.None)
 
-            Call ISH.BLL.FMCommon.AddDeleteColumnToDG(dgDokUebersicht)
+            Call TORTERIO.BLL.FMCommon.AddDeleteColumnToDG(dgDokUebersicht)
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler beim Laden der Struktur " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler beim Laden der Struktur " & ex.Message, ex)
         End Try
 
     End Sub
@@ -65,15 +65,15 @@ Public Class FDokumentOhneRKVID
     Private Sub LoadDaten()
         Try
 
-            Dim m_pfad As String = System.IO.Path.Combine(ISH.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
+            Dim m_pfad As String = System.IO.Path.Combine(TORTERIO.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
 
 
-            m_dt = ISH.BLL.FMDocuments.SelectDocuments(m_ds, DocumentHelper.DocumentKeyType.Individual, m_HID)
+            m_dt = TORTERIO.BLL.FMDocuments.SelectDocuments(m_ds, DocumentHelper.DocumentKeyType.Individual, m_HID)
             dgDokUebersicht.DataSource = m_dt
 
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler beim Laden der Daten " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler beim Laden der Daten " & ex.Message, ex)
         End Try
     End Sub
 
@@ -89,18 +89,18 @@ Public Class FDokumentOhneRKVID
         Try
             ' Produces category strings that end in ";". For example, CatID 5 and WID 12 give "5;"
             ' and "5,12;".
-            Dim j As New ISH.BLL.Documents.FDocAdd(m_ds, LROOESecurityProvider.CurrentUser, m_CatID & ";", m_CatID & "," & m_WID & ";", "")
+            Dim j As New TORTERIO.BLL.Documents.FDocAdd(m_ds, DRARALIOSecurityProvider.CurrentUser, m_CatID & ";", m_CatID & "," & m_WID & ";", "")
             If j.ShowDialog() = DialogResult.OK Then
 
-                Dim docuemnt As ISH.BLL.Documents.Document = j.Document
+                Dim docuemnt As TORTERIO.BLL.Documents.Document = j.Document
                 docuemnt.KeyType = DocumentHelper.DocumentKeyType.Individual
                 docuemnt.Key = m_HID
                 ' Dashes in the key become folder levels. For example, "A-B" becomes root\A\B,
                 ' using the default root when the property is unset.
-                docuemnt.RootFolder = System.IO.Path.Combine(ISH.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
+                docuemnt.RootFolder = System.IO.Path.Combine(TORTERIO.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
 
 
-                Call DocumentHelper.AddDocument(docuemnt, m_ds, m_pluginmanager, LROOESecurityProvider.CurrentUser.ID)
+                Call DocumentHelper.AddDocument(docuemnt, m_ds, m_pluginmanager, DRARALIOSecurityProvider.CurrentUser.ID)
 
                 ' This replaces m_dt, so unsaved grid edits are discarded.
                 LoadDaten()
@@ -108,7 +108,7 @@ Public Class FDokumentOhneRKVID
 
             End If
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
         End Try
     End Sub
 
@@ -138,7 +138,7 @@ Public Class FDokumentOhneRKVID
             cmdSave.Enabled = False
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
         End Try
     End Sub
 
@@ -155,10 +155,29 @@ Public Class FDokumentOhneRKVID
 
             End Select
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
         End Try
     End Sub
 
+
+    Private Sub dgDokUebersicht_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+        Try
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                Dim rowView As DataRowView = CType(dgDokUebersicht.Rows(e.RowIndex).DataBoundItem, DataRowView)
+                If dgDokUebersicht.Columns(e.ColumnIndex).Name = "colShow" Then
+                    Process.Start(rowView("filename").ToString)
+                ElseIf dgDokUebersicht.Columns(e.ColumnIndex).Name = "colDelete" Then
+                    If MsgBox("Wollen Sie das Dokument wirklich löschen?", vbQuestion + vbYesNo) = MsgBoxResult.Yes Then
+                        m_ds.ExcecuteNonQuery("delete from t_doc_ext where docid=@id", m_ds.GetNewParameter("@id", rowView("id")))
+                        m_ds.ExcecuteNonQuery("delete from ixdoc where id=@id", m_ds.GetNewParameter("@id", rowView("id")))
+                        LoadDaten()
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
+        End Try
+    End Sub
 
 #End Region
 

@@ -1,11 +1,11 @@
 Imports System.Windows.Forms
 Imports System.ComponentModel
-Imports ISH
+Imports TORTERIO
 Public Class FEditTeilnehmer
     Private m_Begleitung As DataTable
     Private m_KursID As Integer
     Private m_Changes As Boolean = True
-    Private m_ds As XMLStructure.ISHDataSource
+    Private m_ds As XMLStructure.TORTERIODataSource
 
     Private m_dr As DataRowView
     Private m_PNR As String
@@ -15,7 +15,7 @@ Public Class FEditTeilnehmer
     ''' </summary>
     Private m_IgnoreTextChange As Boolean = True
 
-    Public Sub New(ds As XMLStructure.ISHDataSource, ByRef dr As DataRowView)
+    Public Sub New(ds As XMLStructure.TORTERIODataSource, ByRef dr As DataRowView)
         ' This call is required by the designer.
         InitializeComponent()
 

@@ -35,12 +35,12 @@ Partial Class FPersDetails
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.cmdSave = New System.Windows.Forms.Button()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.dgAnzeigeRechte = New ISH.ISH_DataGridView()
-        Me.dgUserInfo = New ISH.ISH_DataGridView()
+        Me.dgAnzeigeRechte = New TORTERIO.TORTERIO_DataGridView()
+        Me.dgUserInfo = New TORTERIO.TORTERIO_DataGridView()
         Me.lbPersinfo = New System.Windows.Forms.Label()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
-        Me.DataGridFilterBox1 = New ISH.DataGridFilterBox()
+        Me.DataGridFilterBox1 = New TORTERIO.DataGridFilterBox()
         Me.lbAnzahl = New System.Windows.Forms.Label()
         Me.TableLayoutPanel2.SuspendLayout()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -207,7 +207,7 @@ Partial Class FPersDetails
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = Global.ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = Global.TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel2.Location = New System.Drawing.Point(10, 38)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(910, 3)
@@ -285,11 +285,11 @@ Partial Class FPersDetails
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents dgAnzeigeRechte As ISH.ISH_DataGridView
-    Friend WithEvents dgUserInfo As ISH.ISH_DataGridView
+    Friend WithEvents dgAnzeigeRechte As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgUserInfo As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents lbPersinfo As System.Windows.Forms.Label
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents DataGridFilterBox1 As ISH.DataGridFilterBox
+    Friend WithEvents DataGridFilterBox1 As TORTERIO.DataGridFilterBox
     Friend WithEvents lbAnzahl As System.Windows.Forms.Label
 End Class

@@ -1,18 +1,18 @@
 Imports System.Windows.Forms
 
-Imports ISH.XMLStructure
-Imports ISH.BLL
+Imports TORTERIO.XMLStructure
+Imports TORTERIO.BLL
 Imports RKVView
 
-Imports ISH
+Imports TORTERIO
 
 Public Class FPersDetails
-    Private m_ds As ISHDataSource
+    Private m_ds As TORTERIODataSource
     Private m_dt As DataTable
     Private m_pnr As String
 
 #Region "Ini"
-    Public Sub New(ByVal ds As ISHDataSource, ByVal pnr As String)
+    Public Sub New(ByVal ds As TORTERIODataSource, ByVal pnr As String)
         InitializeComponent()
 
         m_ds = ds

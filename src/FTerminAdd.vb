@@ -142,7 +142,7 @@ Public Class FTerminAdd
             cbBeschreibung.ValueMember = "terminbeschreibung"
             cbBeschreibung.DataSource = dtable
         Catch ex As Exception
-            LogHandler.ShowError(GetType(FTermin), "Fehler beim Befüllen der Combobox " & ex.Message, ex)
+            LogHandler.ShowError(GetType(FTerminAdd), "Fehler beim Befüllen der Combobox " & ex.Message, ex)
         End Try
     End Sub
 
@@ -318,7 +318,7 @@ Public Class FTerminAdd
                 dtpBis.Value = dt.AddDays(5 - weekday)
             End If
         Catch ex As Exception
-            LogHandler.ShowError(GetType(FTermin), "Fehler beim Setzen des Bis Datum " & vbCrLf & ex.Message, ex)
+            LogHandler.ShowError(GetType(FTerminAdd), "Fehler beim Setzen des Bis Datum " & vbCrLf & ex.Message, ex)
         End Try
     End Sub
 
@@ -326,7 +326,7 @@ Public Class FTerminAdd
         Dim slist As TORTERIOHashArrayList = CType(EVMMain.SelElements, TORTERIOHashArrayList)
         If slist IsNot Nothing Then
             Dim stRaum As String = "" 'Für seminarOrt-Vorgabe
-            For Each canvasItem As ISHGBase In slist
+            For Each canvasItem As TORTERIOGBase In slist
                 ' Only elements with GewerkID 49 add to the room text. All others are skipped.
                 If canvasItem.GewerkID = 49 Then
                     Dim dr As DataRow = FMCommon.GetQRR_xxxByRKVID(m_ds, "QRR_RAUM", canvasItem.RKVId)

@@ -28,7 +28,7 @@ Partial Class FUebersichtZuw
         Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FUebersichtZuw))
-        Me.dgzuw = New ISH.ISH_DataGridView()
+        Me.dgzuw = New TORTERIO.TORTERIO_DataGridView()
         Me.cms = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.cmnAlle = New System.Windows.Forms.ToolStripMenuItem()
         Me.cmnKeine = New System.Windows.Forms.ToolStripMenuItem()
@@ -41,7 +41,7 @@ Partial Class FUebersichtZuw
         Me.cmdSave = New System.Windows.Forms.Button()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
-        Me.DataGridFilterBox1 = New ISH.DataGridFilterBox()
+        Me.DataGridFilterBox1 = New TORTERIO.DataGridFilterBox()
         Me.lbAnzahl = New System.Windows.Forms.Label()
         Me.cmdTeilnehmerAdd = New System.Windows.Forms.Button()
         Me.cmbFilter = New System.Windows.Forms.ComboBox()
@@ -198,7 +198,7 @@ Partial Class FUebersichtZuw
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel2.Location = New System.Drawing.Point(10, 36)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(1184, 3)
@@ -301,7 +301,7 @@ Partial Class FUebersichtZuw
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents dgzuw As ISH.ISH_DataGridView
+    Friend WithEvents dgzuw As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
@@ -309,7 +309,7 @@ Partial Class FUebersichtZuw
     Friend WithEvents cmbStatus As System.Windows.Forms.ComboBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents DataGridFilterBox1 As ISH.DataGridFilterBox
+    Friend WithEvents DataGridFilterBox1 As TORTERIO.DataGridFilterBox
     Friend WithEvents lbAnzahl As Label
     Friend WithEvents cms As ContextMenuStrip
     Friend WithEvents cmnAlle As ToolStripMenuItem

@@ -1,28 +1,28 @@
 Option Strict Off
 Option Explicit On
-Imports ISH
-Imports ISH.BLL.FMEventmanagement
-Imports ISH.PlugInLib
-Imports ISH.BLL
-Imports ISH.XMLStructure
+Imports TORTERIO
+Imports TORTERIO.BLL.FMEventmanagement
+Imports TORTERIO.PlugInLib
+Imports TORTERIO.BLL
+Imports TORTERIO.XMLStructure
 ''' <summary>
 ''' Lists all assignments of one event date (m_TerminID) and lets staff change their status singly,
 ''' in bulk or by deleting.
 ''' </summary>
 Public Class FUebersichtZuw
-    Private m_ds As ISHDataSource
+    Private m_ds As TORTERIODataSource
     Private m_KursID As Integer
     Private m_TerminID As Integer
     Private m_dt As DataTable
     Private m_Pluginmanager As PlugInManager
-    Private m_SecPolicy As LROOESecurityPolicy
+    Private m_SecPolicy As DRARALIOSecurityPolicy
 
-    Public Sub New(ByVal ds As ISHDataSource, ByVal KursAutoid As Integer, ByVal TerminAutoid As Integer, ByVal PluingM As PlugInManager)
+    Public Sub New(ByVal ds As TORTERIODataSource, ByVal KursAutoid As Integer, ByVal TerminAutoid As Integer, ByVal PluingM As PlugInManager)
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
 
         dgzuw.AutoGenerateColumns = False
-        m_SecPolicy = LROOESecurityProvider.GetInheritedSecPolicy("Eventmanagement")
+        m_SecPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicy("Eventmanagement")
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
         m_ds = ds
         m_KursID = KursAutoid

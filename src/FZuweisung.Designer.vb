@@ -45,15 +45,15 @@ Partial Class FZuweisung
         Me.chkWarteliste = New System.Windows.Forms.CheckBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
-        Me.DataGridFilterBox1 = New ISH.DataGridFilterBox()
-        Me.dgPers = New ISH.ISH_DataGridView()
+        Me.DataGridFilterBox1 = New TORTERIO.DataGridFilterBox()
+        Me.dgPers = New TORTERIO.TORTERIO_DataGridView()
         Me.lbAnzahl = New System.Windows.Forms.Label()
         Me.cmdAddPerson = New System.Windows.Forms.Button()
         Me.chkIxuser = New System.Windows.Forms.CheckBox()
         Me.TabFirmen = New System.Windows.Forms.TabPage()
         Me.FlowLayoutPanel2 = New System.Windows.Forms.FlowLayoutPanel()
-        Me.DataGridFilterBox2 = New ISH.DataGridFilterBox()
-        Me.dgFirma = New ISH.ISH_DataGridView()
+        Me.DataGridFilterBox2 = New TORTERIO.DataGridFilterBox()
+        Me.dgFirma = New TORTERIO.TORTERIO_DataGridView()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
         Me.cmdCloseFirma = New System.Windows.Forms.Button()
@@ -226,7 +226,7 @@ Partial Class FZuweisung
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel2.Location = New System.Drawing.Point(5, 81)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(879, 3)
@@ -540,13 +540,13 @@ Partial Class FZuweisung
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPers As System.Windows.Forms.TabPage
     Friend WithEvents TabFirmen As System.Windows.Forms.TabPage
-    Friend WithEvents dgPers As ISH.ISH_DataGridView
+    Friend WithEvents dgPers As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents cmdCloseFirma As System.Windows.Forms.Button
     Friend WithEvents cmdSaveFirma As System.Windows.Forms.Button
     Friend WithEvents cmdAbbruch As System.Windows.Forms.Button
-    Friend WithEvents DataGridFilterBox1 As ISH.DataGridFilterBox
-    Friend WithEvents dgFirma As ISH.ISH_DataGridView
+    Friend WithEvents DataGridFilterBox1 As TORTERIO.DataGridFilterBox
+    Friend WithEvents dgFirma As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents tbAnzahlMitarbeiter As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents chkIxuser As System.Windows.Forms.CheckBox
@@ -555,7 +555,7 @@ Partial Class FZuweisung
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents chkWarteliste As System.Windows.Forms.CheckBox
     Friend WithEvents FlowLayoutPanel2 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents DataGridFilterBox2 As ISH.DataGridFilterBox
+    Friend WithEvents DataGridFilterBox2 As TORTERIO.DataGridFilterBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents cmdClosePers As System.Windows.Forms.Button

@@ -1,11 +1,11 @@
-Imports ISH
-Imports ISH.BLL
-Imports ISH.XMLStructure
-Imports ISH.BLL.Persons
+Imports TORTERIO
+Imports TORTERIO.BLL
+Imports TORTERIO.XMLStructure
+Imports TORTERIO.BLL.Persons
 
 Public Class FZuweisung
 
-    Private m_ds As ISHDataSource
+    Private m_ds As TORTERIODataSource
     Private m_KursId As Integer
     Private m_TerminID As Integer
     Private m_PersZugewiesen As Integer
@@ -15,7 +15,7 @@ Public Class FZuweisung
     ''' PersZugewiesen and PersMax are only shown in the labels. This form does not check them
     ''' against each other.
     ''' </summary>
-    Public Sub New(ByVal ds As ISHDataSource, ByVal KursAutoid As Integer, ByVal TerminAutoid As Integer, ByVal PersZugewiesen As Integer, ByVal PersMax As Integer)
+    Public Sub New(ByVal ds As TORTERIODataSource, ByVal KursAutoid As Integer, ByVal TerminAutoid As Integer, ByVal PersZugewiesen As Integer, ByVal PersMax As Integer)
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
@@ -213,7 +213,7 @@ Public Class FZuweisung
     Private Sub cmdAddPerson_Click(sender As Object, e As EventArgs) Handles cmdAddPerson.Click
         Try
 
-            Dim selector As New ISH.BLL.Persons.PersonSelector("", 6, m_ds, PersonSelector.FormContent.New_Person, PersonSelector.FormInitialState.New_Person, PersonSelector.ExternalActions.ExelExport, Nothing)
+            Dim selector As New TORTERIO.BLL.Persons.PersonSelector("", 6, m_ds, PersonSelector.FormContent.New_Person, PersonSelector.FormInitialState.New_Person, PersonSelector.ExternalActions.ExelExport, Nothing)
             selector.ShowSelector(Nothing)
 
             ' Personenliste neu laden
