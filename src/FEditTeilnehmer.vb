@@ -25,7 +25,7 @@ Public Class FEditTeilnehmer
         ' The row must contain KursID and PNR; both are used again later when the roommate list is
         ' reloaded.
         m_KursID = dr("KursID")
-        m_PNR = dr("PNR")
+        m_PNR = dr("PNR").ToString
         LoadHotelCombo()
         If dr("pnr").ToString <> "" Then
             LoadHotelBegleitpersonen(dr("pnr").ToString, dr("BegleitpersonPNR").ToString)

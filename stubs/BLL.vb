@@ -91,9 +91,10 @@ Namespace TORTERIO.BLL
             Return If(dt.Rows.Count = 0, "", dt.Rows(0)(0).ToString.Trim)
         End Function
 
-        ''' <summary>E-mail address of the person, else defaultValue.</summary>
+        ''' <summary>E-mail address of the person, else defaultValue; of a list "pnr1;pnr2;" the addresses joined by ";".</summary>
         Public Function GetEmailFromPNR(ds As TORTERIODataSource, pnr As Object, flag As Boolean, defaultValue As String) As String
-            Dim m As String = PersonValue(ds, pnr, "email")
+            Dim m As String = If(TypeOf pnr Is String AndAlso CStr(pnr).Contains(";"),
+                String.Join(";", CStr(pnr).Split(";"c).Select(Function(x) PersonValue(ds, x, "email")).Where(Function(x) x <> "")), PersonValue(ds, pnr, "email"))
             Return If(m = "", defaultValue, m)
         End Function
 
@@ -142,8 +143,10 @@ Namespace TORTERIO.BLL
             For Each col As DataGridViewColumn In dg.Columns
                 col.Width = PropertyService.Get(Key(plugin, view, uid, col.Name, "Width"), col.Width)
             Next
-            For Each col As DataGridViewColumn In dg.Columns.Cast(Of DataGridViewColumn).ToList
-                col.DisplayIndex = Math.Min(dg.Columns.Count - 1, PropertyService.Get(Key(plugin, view, uid, col.Name, "Index"), col.DisplayIndex))
+            ' Only saved positions are set, in ascending order.
+            Dim saved = dg.Columns.Cast(Of DataGridViewColumn).Select(Function(c) New With {c, .Index = PropertyService.Get(Key(plugin, view, uid, c.Name, "Index"), -1)})
+            For Each s In saved.Where(Function(x) x.Index >= 0).OrderBy(Function(x) x.Index).ToList
+                s.c.DisplayIndex = Math.Min(dg.Columns.Count - 1, s.Index)
             Next
         End Sub
     End Class

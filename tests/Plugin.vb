@@ -1,5 +1,7 @@
 Imports TORTERIO.XMLStructure
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the plug-in as the host does (Host.Program.Setup, EVMMain docked into a shown Form) on a freshly loaded
 ''' seed database, and reads what the plug-in logged as an error.
@@ -23,6 +25,17 @@ Public Class Plugin
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Selects the tree node at the given indexes below the root (course, then date), as a click does.</summary>
+    Public Function SelectNode(ParamArray indexes() As Integer) As TreeNode
+        Dim n As TreeNode = Main.trvSchulung.Nodes(0)
+        For Each i In indexes
+            n = n.Nodes(i)
+        Next
+        Main.trvSchulung.SelectedNode = n
+        Application.DoEvents()
+        Return n
+    End Function
+
     Public Shared ReadOnly Property Ds As TORTERIODataSource
         Get
             Return XMLProject.ActiveProject.GetDataSource(GarlaRen.My.MySettings.Default.DataSource)
@@ -41,6 +54,59 @@ Public Class Plugin
 
     Public Shared Function Scalar(sql As String) As Object
         Return Ds.RunQuery(sql).Rows(0)(0)
+    End Function
+
+    ''' <summary>
+    ''' Runs a step that opens modal windows (dialogs, message boxes). Each window that opens is handed in turn to the
+    ''' next of the handlers; one beyond them (a message box) is answered with its Yes or OK button. A handler runs from
+    ''' the window's own message loop, so that the windows it opens are answered too. A handler that fails, or a window
+    ''' still open after ten seconds, fails the test instead of hanging it.
+    ''' </summary>
+    Public Shared Sub Modal(stepAction As Action, ParamArray handlers() As Action(Of Form))
+        Dim queue As New Queue(Of Action(Of Form))(handlers)
+        Dim seen As New Dictionary(Of Form, Date)
+        Dim failure As Exception = Nothing
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not f.Modal OrElse Not f.Visible Then Continue For
+                                   If Not seen.ContainsKey(f) Then
+                                       seen(f) = Now
+                                       Dim handler As Action(Of Form) = If(queue.Count > 0, queue.Dequeue(), Sub(w) Press(w, "Yes", "OK"))
+                                       f.BeginInvoke(New MethodInvoker(Sub()
+                                                                           Try
+                                                                               handler(f)
+                                                                           Catch ex As Exception
+                                                                               failure = New Exception("in window " & f.Text, ex)
+                                                                               f.Close()
+                                                                           End Try
+                                                                       End Sub))
+                                   ElseIf Now - seen(f) > TimeSpan.FromSeconds(10) Then
+                                       failure = New TimeoutException("window left open: " & f.Text)
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            stepAction()
+        Finally
+            t.Dispose()
+        End Try
+        If failure IsNot Nothing Then Throw failure
+        Assert.Empty(queue)
+    End Sub
+
+    ''' <summary>Clicks the first button of the window whose text is one of the given texts.</summary>
+    Public Shared Sub Press(f As Control, ParamArray texts() As String)
+        For Each b In Find(Of Button)(f)
+            If texts.Contains(b.Text) Then b.PerformClick() : Return
+        Next
+        Throw New InvalidOperationException("no button " & String.Join("/", texts) & " in " & f.Text)
+    End Sub
+
+    Public Shared Function Find(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is T, {CType(c, T)}, {}).Concat(Find(Of T)(c)))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -11,7 +11,10 @@ Public Class Program
     ''' sets the AppData/Reports folders beside Host.exe and the settings file AppData\Properties.xml.
     ''' </summary>
     Public Shared Sub Setup()
-        Dim dir As String = Path.GetDirectoryName(GetType(Program).Assembly.Location)
+        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory ' Host.exe's folder; under a test runner that shadow-copies assemblies, still the folder with AppData
+        ' The plug-in's users work in German: dates and prices are read and written as "dd.MM.yyyy" and "12,50".
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-AT")
+        Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
         Dim cfg = ConfigurationManager.OpenExeConfiguration(GetType(Program).Assembly.Location).AppSettings.Settings
         XMLProject.ActiveProject = New XMLProject(cfg("ConnectionString").Value)
         PlugInManager.AppDataPath = Directory.CreateDirectory(Path.Combine(dir, "AppData")).FullName

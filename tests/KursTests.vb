@@ -1,0 +1,104 @@
+Public Class KursTests
+
+    <Fact>
+    Public Sub AddsAndEditsCourse()
+        Using p As New Plugin
+            p.SelectNode()
+            Plugin.Modal(Sub() p.Main.cmdKursAdd.PerformClick(),
+                         Sub(f)
+                             Dim d = CType(f, FKursAdd)
+                             d.cbGruppe.Text = "SEM" : d.cbKursID.Text = "9" : d.cbKurz.Text = "NEU" : d.cbLang.Text = "Neuer Kurs" : d.tbKurspreis.Text = "99"
+                             Later(f, Sub() d.cmdSave.PerformClick())
+                         End Sub)
+            Assert.Equal("SEM:9|NEU|99,00|40", String.Join("|", Plugin.Ds.RunQuery("select grpid, kurzbez, preis, sortierung from t_evm_kurse where langbez='Neuer Kurs'").Rows(0).ItemArray))
+            p.SelectNode(2)
+            Dim kursID As String = Nothing
+            Plugin.Modal(Sub() p.Main.cmdKursEdit.PerformClick(),
+                         Sub(f)
+                             Dim d = CType(f, FKursAdd)
+                             kursID = d.cbKursID.Text
+                             d.cbLang.Text = "Kurs umbenannt"
+                             Later(f, Sub() d.cmdSave.PerformClick())
+                         End Sub)
+            Assert.Equal("9", kursID)
+            Assert.Equal("Kurs umbenannt", p.Main.trvSchulung.Nodes(0).Nodes(2).Text)
+            Assert.Equal("SEM:9", Plugin.Scalar("select grpid from t_evm_kurse where langbez='Kurs umbenannt'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RefusesCourseWithEmptyRequiredField()
+        Using p As New Plugin
+            p.SelectNode()
+            Plugin.Modal(Sub() p.Main.cmdKursAdd.PerformClick(),
+                         Sub(f)
+                             Dim d = CType(f, FKursAdd)
+                             d.cbLang.Text = ""
+                             Later(f, Sub()
+                                          d.cmdSave.PerformClick()
+                                          d.cmdClose.PerformClick()
+                                      End Sub)
+                         End Sub)
+            Assert.Equal(3L, Plugin.Scalar("select count(*) from t_evm_kurse"))
+            Assert.Equal(2, p.Main.trvSchulung.Nodes(0).Nodes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletesCourseWithItsDates()
+        Using p As New Plugin
+            p.SelectNode(1)
+            Plugin.Modal(Sub() p.Main.cmdKursDel.PerformClick())
+            Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_kurse where autoid=2"))
+            Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_termin where kursid=2"))
+            Assert.Equal(1, p.Main.trvSchulung.Nodes(0).Nodes.Count)
+        End Using
+    End Sub
+
+    ''' <summary>Dropping a course onto another puts it in front of it and renumbers sortierung in tree order.</summary>
+    <Fact>
+    Public Sub ReordersCoursesByDragAndDrop()
+        Using p As New Plugin
+            Dim tree = p.Main.trvSchulung
+            Dim e As New DragEventArgs(New DataObject("text"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.None)
+            p.Main.TreeView1_DragEnter(tree, e)
+            Assert.Equal(DragDropEffects.None, e.Effect)
+            e = New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(1)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.None)
+            p.Main.TreeView1_DragEnter(tree, e)
+            Assert.Equal(DragDropEffects.Move, e.Effect)
+            p.SelectNode(0)
+            p.Main.TreeView1_DragDrop(tree, e)
+            Assert.Equal("GRUND:10,AWS:20,BRAND:30", String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+            p.Main.chkAktivKurs.Checked = True
+            Assert.Equal({"Grundschulung Facility Management", "Anwenderseminar", "Brandschutzschulung"}, tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        End Using
+    End Sub
+
+    ''' <summary>The Öffentlich check box of a course row writes the flag at once.</summary>
+    <Fact>
+    Public Sub WritesPublicFlagFromGrid()
+        Using p As New Plugin
+            p.SelectNode(0)
+            p.SelectNode()
+            Click(p.Main.dgAnzeige, "colCHKOeffentlich", 1)
+            Click(p.Main.dgAnzeige, "colCHKOeffentlich", 0)
+            Assert.Equal("False,True", String.Join(",", Plugin.Ds.RunQuery("select isoeffentlich from t_evm_kurse where autoid<3 order by autoid").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+        End Using
+    End Sub
+
+    ''' <summary>Runs a step of a dialog from its message loop, so that the message boxes it opens are answered.</summary>
+    Friend Shared Sub Later(f As Form, a As MethodInvoker)
+        f.BeginInvoke(a)
+    End Sub
+
+    ''' <summary>A mouse click on the centre of a grid cell, as the grid receives it.</summary>
+    Friend Shared Sub Click(dg As DataGridView, col As String, row As Integer)
+        Dim r = dg.GetCellDisplayRectangle(dg.Columns(col).Index, row, False)
+        Dim a As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each m In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dg, {a})
+        Next
+        Application.DoEvents()
+    End Sub
+
+End Class
