@@ -177,9 +177,13 @@ Namespace TORTERIO.BLL.Documents
             AddButtons(Me)
         End Sub
 
+        Private m_Document As Document
+
+        ''' <summary>The chosen file, read from the fields once they are filled; the caller adds key and folder to it.</summary>
         Public ReadOnly Property Document As Document
             Get
-                Return New Document With {.SourceFile = tbFile.Text, .Bezeichnung = tbBez.Text, .AZ = tbAZ.Text, .Tooltip = tbInfo.Text, .KeyType = DocumentHelper.DocumentKeyType.Individual}
+                If m_Document Is Nothing Then m_Document = New Document With {.SourceFile = tbFile.Text, .Bezeichnung = tbBez.Text, .AZ = tbAZ.Text, .Tooltip = tbInfo.Text, .KeyType = DocumentHelper.DocumentKeyType.Individual}
+                Return m_Document
             End Get
         End Property
     End Class

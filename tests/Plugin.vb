@@ -97,6 +97,15 @@ Public Class Plugin
         Assert.Empty(queue)
     End Sub
 
+    ''' <summary>Clicks a grid cell as the mouse does: makes it current, then raises CellClick and CellContentClick.</summary>
+    Public Shared Sub ClickCell(dg As DataGridView, col As String, row As Integer)
+        dg.CurrentCell = dg.Rows(row).Cells(col)
+        Dim e As New DataGridViewCellEventArgs(dg.Columns(col).Index, row)
+        For Each m In {"OnCellClick", "OnCellContentClick"}
+            GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dg, {e})
+        Next
+    End Sub
+
     ''' <summary>Clicks the first button of the window whose text is one of the given texts.</summary>
     Public Shared Sub Press(f As Control, ParamArray texts() As String)
         For Each b In Find(Of Button)(f)

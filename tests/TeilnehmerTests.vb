@@ -3,15 +3,6 @@ Imports System.Reflection
 ''' <summary>Participants of a date (dgAnzeige, FZuweisung, FUebersichtZuw, FEditTeilnehmer), its context menu, person overview and waiting list.</summary>
 Public Class TeilnehmerTests
 
-    ''' <summary>Clicks the cell the way the grid does: makes it the current cell, then OnCellClick and OnCellContentClick.</summary>
-    Private Shared Sub ClickCell(dg As DataGridView, col As String, row As Integer)
-        dg.CurrentCell = dg.Rows(row).Cells(col)
-        Dim e As New DataGridViewCellEventArgs(dg.Columns(col).Index, row)
-        For Each m In {"OnCellClick", "OnCellContentClick"}
-            GetType(DataGridView).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dg, {e})
-        Next
-    End Sub
-
     ''' <summary>The index of the grid row whose bound column has the value.</summary>
     Private Shared Function RowOf(dg As DataGridView, column As String, value As Object) As Integer
         Return dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)(column).ToString = value.ToString).Index
@@ -19,7 +10,7 @@ Public Class TeilnehmerTests
 
     ''' <summary>Ticks the check box colCHK of the row as a click does and leaves the cell.</summary>
     Private Shared Sub Tick(dg As DataGridView, column As String, value As Object)
-        ClickCell(dg, "colCHK", RowOf(dg, column, value))
+        Plugin.ClickCell(dg, "colCHK", RowOf(dg, column, value))
         dg.EndEdit()
     End Sub
 
@@ -40,7 +31,7 @@ Public Class TeilnehmerTests
         Using p As New Plugin
             p.SelectNode(0)
             Dim dg = p.Main.dgAnzeige
-            Plugin.Modal(Sub() ClickCell(dg, "colTeilnehmerAdd", RowOf(dg, "autoid", 2)),
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colTeilnehmerAdd", RowOf(dg, "autoid", 2)),
                          Sub(f)
                              Dim z = CType(f, FZuweisung)
                              Tick(z.dgPers, "pnr", "1001")
@@ -68,7 +59,7 @@ Public Class TeilnehmerTests
         Using p As New Plugin
             p.SelectNode(0)
             Dim dg = p.Main.dgAnzeige
-            Plugin.Modal(Sub() ClickCell(dg, "colZuweisungen", RowOf(dg, "autoid", 1)),
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colZuweisungen", RowOf(dg, "autoid", 1)),
                          Sub(f)
                              Dim u = CType(f, FUebersichtZuw)
                              Tick(u.dgzuw, "pnr", "1004")
@@ -79,7 +70,7 @@ Public Class TeilnehmerTests
                              u.cmdSave.PerformClick()
                              u.cmbFilter.SelectedValue = 3
                              Assert.Equal(2, u.dgzuw.Rows.Count)
-                             ClickCell(u.dgzuw, "colDelete", RowOf(u.dgzuw, "pnr", "1005"))
+                             Plugin.ClickCell(u.dgzuw, "colDelete", RowOf(u.dgzuw, "pnr", "1005"))
                              Assert.Equal(1, u.dgzuw.Rows.Count)
                              u.cmdClose.PerformClick()
                          End Sub)
@@ -97,11 +88,11 @@ Public Class TeilnehmerTests
             Dim r = RowOf(dg, "pnr", "1003")
             EditCell(dg, "colBemerkung", r, "vegetarisch")
             EditCell(dg, "colZusatz", r, "Rollstuhl")
-            ClickCell(dg, "colMappe", r)
+            Plugin.ClickCell(dg, "colMappe", r)
             Assert.Equal("vegetarisch", Zuw("bemerkung", 1, "1003"))
             Assert.Equal("Rollstuhl", Zuw("zusatzinfo", 1, "1003"))
             Assert.True(CBool(Zuw("Mappe", 1, "1003")))
-            Plugin.Modal(Sub() ClickCell(dg, "colFirmenzuw", r),
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colFirmenzuw", r),
                          Sub(f)
                              Dim g = Plugin.Find(Of DataGridView)(f).First
                              g.CurrentCell = g.Rows(RowOf(g, "autoid", 1)).Cells(0)
@@ -110,7 +101,7 @@ Public Class TeilnehmerTests
             Assert.Equal(1, CInt(Zuw("firmenidrechnung", 1, "1003")))
             Assert.Equal("Muster Bau GmbH", dg.Rows(RowOf(dg, "pnr", "1003")).Cells("colFirma").Value)
             ' no choice: the entry is removed once confirmed
-            Plugin.Modal(Sub() ClickCell(dg, "colFirmenzuw", RowOf(dg, "pnr", "1003")), Sub(f) Plugin.Press(f, "Abbrechen"))
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colFirmenzuw", RowOf(dg, "pnr", "1003")), Sub(f) Plugin.Press(f, "Abbrechen"))
             Assert.Equal(0, CInt(Zuw("firmenidrechnung", 1, "1003")))
         End Using
     End Sub
@@ -120,7 +111,7 @@ Public Class TeilnehmerTests
         Using p As New Plugin
             p.SelectNode(0, 0)
             Dim dg = p.Main.dgAnzeige
-            Plugin.Modal(Sub() ClickCell(dg, "colTeilnehmerBearbeiten", RowOf(dg, "pnr", "1004")),
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colTeilnehmerBearbeiten", RowOf(dg, "pnr", "1004")),
                          Sub(f)
                              Dim t = CType(f, FEditTeilnehmer)
                              t.chkGutschrift.Checked = True
@@ -140,7 +131,7 @@ Public Class TeilnehmerTests
             Assert.Equal("Spätanreise", Zuw("bemerkung", 1, "1004"))
             Assert.Equal("10 Prozent", dg.Rows(RowOf(dg, "pnr", "1004")).Cells("colRabatt").Value)
             ' a company has no PNR: the dialog opens all the same
-            Plugin.Modal(Sub() ClickCell(dg, "colTeilnehmerBearbeiten", RowOf(dg, "firmenid", 3)), Sub(f) CType(f, FEditTeilnehmer).btBeenden.PerformClick())
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colTeilnehmerBearbeiten", RowOf(dg, "firmenid", 3)), Sub(f) CType(f, FEditTeilnehmer).btBeenden.PerformClick())
         End Using
     End Sub
 
@@ -149,13 +140,13 @@ Public Class TeilnehmerTests
         Using p As New Plugin
             p.SelectNode(0, 0)
             Dim dg = p.Main.dgAnzeige
-            ClickCell(dg, "colDetails", RowOf(dg, "pnr", "1002"))
+            Plugin.ClickCell(dg, "colDetails", RowOf(dg, "pnr", "1002"))
             Dim d = Application.OpenForms.OfType(Of FPersDetails).Single
             Application.DoEvents()
             Assert.Equal(2, d.dgUserInfo.Rows.Count)
             d.Close()
             Dim title As String = Nothing
-            Plugin.Modal(Sub() ClickCell(dg, "colDokumenteTeilnehmerMitTerminID", RowOf(dg, "pnr", "1002")),
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colDokumenteTeilnehmerMitTerminID", RowOf(dg, "pnr", "1002")),
                    Sub(f)
                        title = f.Text
                        f.Close()
@@ -184,13 +175,13 @@ Public Class TeilnehmerTests
     Public Sub PersonOverviewShowsDetailsAndDocuments()
         Using p As New Plugin
             Dim dg = p.Main.dgPers
-            ClickCell(dg, "colDetails", RowOf(dg, "pnr", "1004"))
+            Plugin.ClickCell(dg, "colDetails", RowOf(dg, "pnr", "1004"))
             Dim d = Application.OpenForms.OfType(Of FPersDetails).Single
             Application.DoEvents()
             Assert.Equal(2, d.dgUserInfo.Rows.Count)
             d.Close()
             Dim title As String = Nothing
-            Plugin.Modal(Sub() ClickCell(dg, "colDokumenteTeilnehmer", RowOf(dg, "pnr", "1004")),
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colDokumenteTeilnehmer", RowOf(dg, "pnr", "1004")),
                    Sub(f)
                        title = f.Text
                        f.Close()
@@ -203,9 +194,9 @@ Public Class TeilnehmerTests
     Public Sub RemovesFromWaitingListOnlyWhenConfirmed()
         Using p As New Plugin
             Dim dg = p.Main.dgWarteliste
-            Plugin.Modal(Sub() ClickCell(dg, "colZuw", RowOf(dg, "pnr", "1005")), Sub(f) Plugin.Press(f, "No", "Nein"))
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colZuw", RowOf(dg, "pnr", "1005")), Sub(f) Plugin.Press(f, "No", "Nein"))
             Assert.Equal(8, CInt(Zuw("statusid", 1, "1005")))
-            Plugin.Modal(Sub() ClickCell(dg, "colZuw", RowOf(dg, "pnr", "1005")))
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colZuw", RowOf(dg, "pnr", "1005")))
             Assert.Equal(3, CInt(Zuw("statusid", 1, "1005")))
             Assert.Equal(0, dg.Rows.Count)
         End Using
