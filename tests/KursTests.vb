@@ -8,7 +8,7 @@ Public Class KursTests
                          Sub(f)
                              Dim d = CType(f, FKursAdd)
                              d.cbGruppe.Text = "SEM" : d.cbKursID.Text = "9" : d.cbKurz.Text = "NEU" : d.cbLang.Text = "Neuer Kurs" : d.tbKurspreis.Text = "99"
-                             Later(f, Sub() d.cmdSave.PerformClick())
+                             d.cmdSave.PerformClick()
                          End Sub)
             Assert.Equal("SEM:9|NEU|99,00|40", String.Join("|", Plugin.Ds.RunQuery("select grpid, kurzbez, preis, sortierung from t_evm_kurse where langbez='Neuer Kurs'").Rows(0).ItemArray))
             p.SelectNode(2)
@@ -18,7 +18,7 @@ Public Class KursTests
                              Dim d = CType(f, FKursAdd)
                              kursID = d.cbKursID.Text
                              d.cbLang.Text = "Kurs umbenannt"
-                             Later(f, Sub() d.cmdSave.PerformClick())
+                             d.cmdSave.PerformClick()
                          End Sub)
             Assert.Equal("9", kursID)
             Assert.Equal("Kurs umbenannt", p.Main.trvSchulung.Nodes(0).Nodes(2).Text)
@@ -34,10 +34,8 @@ Public Class KursTests
                          Sub(f)
                              Dim d = CType(f, FKursAdd)
                              d.cbLang.Text = ""
-                             Later(f, Sub()
-                                          d.cmdSave.PerformClick()
-                                          d.cmdClose.PerformClick()
-                                      End Sub)
+                             d.cmdSave.PerformClick()
+                             d.cmdClose.PerformClick()
                          End Sub)
             Assert.Equal(3L, Plugin.Scalar("select count(*) from t_evm_kurse"))
             Assert.Equal(2, p.Main.trvSchulung.Nodes(0).Nodes.Count)
@@ -84,11 +82,6 @@ Public Class KursTests
             Click(p.Main.dgAnzeige, "colCHKOeffentlich", 0)
             Assert.Equal("False,True", String.Join(",", Plugin.Ds.RunQuery("select isoeffentlich from t_evm_kurse where autoid<3 order by autoid").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
         End Using
-    End Sub
-
-    ''' <summary>Runs a step of a dialog from its message loop, so that the message boxes it opens are answered.</summary>
-    Friend Shared Sub Later(f As Form, a As MethodInvoker)
-        f.BeginInvoke(a)
     End Sub
 
     ''' <summary>A mouse click on the centre of a grid cell, as the grid receives it.</summary>
