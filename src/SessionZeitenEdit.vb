@@ -93,7 +93,7 @@ Public Class SessionZeitenEdit
                 Try
                     Dim currentCell = dgSessionTime.Item(e.ColumnIndex, e.RowIndex)
                     'Wert User  Eingabe
-                    Dim newValue As TimeSpan? = Nothing
+                    Dim newValue As TimeSpan
                     If Not IsDBNull(e.FormattedValue) Then
                         Dim stringresult = e.FormattedValue
                         ' TryParse accepts input such as "9:30", which gives 09:30:00.

@@ -1,0 +1,73 @@
+Public Class SessionTests
+
+    ''' <summary>The plug-in on the session tab of course 1's first date (day 1: two sessions).</summary>
+    Private Shared Function Open() As Plugin
+        Dim p As New Plugin
+        p.SelectNode(0, 0)
+        p.Main.TabControl1.SelectedTab = p.Main.TabSessionBearbeiten
+        Application.DoEvents()
+        Return p
+    End Function
+
+    Private Shared Sub Waehle(p As Plugin, row As Integer)
+        p.Main.dgSession.CurrentCell = p.Main.dgSession.Rows(row).Cells("colName")
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub EditsSavesAndDeletesSessions()
+        Using p = Open()
+            Dim m = p.Main
+            Waehle(p, 1)
+            m.tbSessionName.Text = "Workshop Instandhaltung"
+            Plugin.Modal(Sub() m.btnSave.PerformClick())
+            Assert.Equal("Workshop Instandhaltung", Plugin.Scalar("select name from t_evm_session where autoid=2"))
+            ' the last row: Mono's grid selects the row after a removed one before it drops it
+            Plugin.Modal(Sub() Plugin.ClickCell(m.dgSession, "colSessionDelete", 1))
+            Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_session where autoid=2"))
+            Assert.Equal(1, m.dgSession.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewSessionStoresInternalSpeaker()
+        Using p = Open()
+            Dim m = p.Main
+            m.btnSessionAdd.PerformClick()
+            Waehle(p, 2)
+            m.tbSessionName.Text = "Neu"
+            m.cbExternerVortragender.Checked = False ' a new row shows as external (no PNR): the selector is for internal ones
+            Plugin.Modal(Sub() m.btpsVortragender.PerformClick(),
+                         Sub(f)
+                             Dim dg = Plugin.Find(Of DataGridView)(f).First
+                             dg.ClearSelection()
+                             dg.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("pnr").Value.ToString = "1002").Selected = True
+                             Plugin.Press(f, "OK")
+                         End Sub)
+            Plugin.Modal(Sub() m.btnSave.PerformClick())
+            Assert.Equal("1002;|0", Plugin.Scalar("select concat_ws('|', vortragender_pnr, vortragender_text, isvortragenderextern) from t_evm_session where name='Neu' and tagid=1"))
+            Assert.Equal(3L, Plugin.Scalar("select count(*) from t_evm_session"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChosenCategoriesFillTheSessionField()
+        Using p = Open()
+            Dim m = p.Main
+            Dim vorher As Boolean
+            Waehle(p, 0) ' Eröffnung: Organisation
+            Plugin.Modal(Sub() m.btnKategorienEdit.PerformClick(),
+                         Sub(f)
+                             Dim d = CType(f, FKategorienEdit)
+                             Dim zeile = Function(name As String) d.dgKategories.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("colBezeichnung").Value.ToString = name)
+                             vorher = CBool(zeile("Organisation").Cells("colCheck").Value)
+                             Plugin.ClickCell(d.dgKategories, "colCheck", zeile("Technik").Index)
+                             d.dgKategories.EndEdit()
+                             d.btnSave.PerformClick()
+                         End Sub)
+            Assert.True(vorher)
+            Assert.Equal("Organisation;Technik", m.tbSessionKategorien.Text)
+        End Using
+    End Sub
+
+End Class
