@@ -20,8 +20,10 @@ Public Class SessionTests
             Dim m = p.Main
             Waehle(p, 1)
             m.tbSessionName.Text = "Workshop Instandhaltung"
+            m.tbSessionOrt.Text = "Saal 3"
+            m.tbExternerVortragender.Text = "Dr. Gast"
             Plugin.Modal(Sub() m.btnSave.PerformClick())
-            Assert.Equal("Workshop Instandhaltung", Plugin.Scalar("select name from t_evm_session where autoid=2"))
+            Assert.Equal("Workshop Instandhaltung|Saal 3|Dr. Gast|1", Plugin.Scalar("select concat_ws('|', name, ort, vortragender_text, isvortragenderextern) from t_evm_session where autoid=2"))
             ' the last row: Mono's grid selects the row after a removed one before it drops it
             Plugin.Modal(Sub() Plugin.ClickCell(m.dgSession, "colSessionDelete", 1))
             Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_session where autoid=2"))
