@@ -22,6 +22,22 @@ Public Class TeilnehmerTests
         dg.EndEdit()
     End Sub
 
+    ''' <summary>Clicks the person's details (two bookings listed) and documents column (the documents window of the key).</summary>
+    Private Shared Sub DetailsAndDocuments(dg As DataGridView, pnr As String, docColumn As String, docTitle As String)
+        Plugin.ClickCell(dg, "colDetails", RowOf(dg, "pnr", pnr))
+        Dim d = Application.OpenForms.OfType(Of FPersDetails).Single
+        Application.DoEvents()
+        Assert.Equal(2, d.dgUserInfo.Rows.Count)
+        d.Close()
+        Dim title As String = Nothing
+        Plugin.Modal(Sub() Plugin.ClickCell(dg, docColumn, RowOf(dg, "pnr", pnr)),
+                     Sub(f)
+                         title = f.Text
+                         f.Close()
+                     End Sub)
+        Assert.Equal(docTitle, title)
+    End Sub
+
     Private Shared Function Zuw(column As String, terminid As Integer, pnr As String) As Object
         Return Plugin.Scalar("select " & column & " from t_evm_kurs_pnr_zuw where terminid=" & terminid & " and pnr='" & pnr & "'")
     End Function
@@ -140,18 +156,7 @@ Public Class TeilnehmerTests
         Using p As New Plugin
             p.SelectNode(0, 0)
             Dim dg = p.Main.dgAnzeige
-            Plugin.ClickCell(dg, "colDetails", RowOf(dg, "pnr", "1002"))
-            Dim d = Application.OpenForms.OfType(Of FPersDetails).Single
-            Application.DoEvents()
-            Assert.Equal(2, d.dgUserInfo.Rows.Count)
-            d.Close()
-            Dim title As String = Nothing
-            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colDokumenteTeilnehmerMitTerminID", RowOf(dg, "pnr", "1002")),
-                   Sub(f)
-                       title = f.Text
-                       f.Close()
-                   End Sub)
-            Assert.Equal("Dokumente 1-1002", title)
+            DetailsAndDocuments(dg, "1002", "colDokumenteTeilnehmerMitTerminID", "Dokumente 1-1002")
         End Using
     End Sub
 
@@ -175,18 +180,7 @@ Public Class TeilnehmerTests
     Public Sub PersonOverviewShowsDetailsAndDocuments()
         Using p As New Plugin
             Dim dg = p.Main.dgPers
-            Plugin.ClickCell(dg, "colDetails", RowOf(dg, "pnr", "1004"))
-            Dim d = Application.OpenForms.OfType(Of FPersDetails).Single
-            Application.DoEvents()
-            Assert.Equal(2, d.dgUserInfo.Rows.Count)
-            d.Close()
-            Dim title As String = Nothing
-            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colDokumenteTeilnehmer", RowOf(dg, "pnr", "1004")),
-                   Sub(f)
-                       title = f.Text
-                       f.Close()
-                   End Sub)
-            Assert.Equal("Dokumente 1004", title)
+            DetailsAndDocuments(dg, "1004", "colDokumenteTeilnehmer", "Dokumente 1004")
         End Using
     End Sub
 
