@@ -219,6 +219,8 @@ Partial Public Class EVMMain
                             .Item("SessionTimeId") = Me.cbTime.SelectedValue
                             .Item("Zeit") = Me.cbTime.SelectedItem("Zeit")
                         End If
+                        ' Ends an edit the binding holds open on the row (Mono's does on the first row), so the row counts as Modified.
+                        .EndEdit()
                     End With
                 Catch ex As Exception
                     LogHandler.ShowError(GetType(EVMMain), "Fehler beim Verlassen der Zeile " & vbNewLine & ex.Message, ex)

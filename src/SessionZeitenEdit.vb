@@ -95,7 +95,7 @@ Public Class SessionZeitenEdit
                     'Wert User  Eingabe
                     Dim newValue As TimeSpan
                     If Not IsDBNull(e.FormattedValue) Then
-                        Dim stringresult = e.FormattedValue
+                        Dim stringresult = e.FormattedValue.ToString
                         ' TryParse accepts input such as "9:30", which gives 09:30:00.
                         If TimeSpan.TryParse(stringresult, newValue) Then
                             dgSessionTime.Rows(e.RowIndex).ErrorText = ""

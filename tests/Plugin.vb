@@ -106,6 +106,14 @@ Public Class Plugin
         Next
     End Sub
 
+    ''' <summary>Types the text into the cell and leaves it; False when the grid's validation keeps the edit open.</summary>
+    Public Shared Function EditCell(dg As DataGridView, col As String, row As Integer, text As String) As Boolean
+        dg.CurrentCell = dg.Rows(row).Cells(col)
+        dg.BeginEdit(True)
+        dg.EditingControl.Text = text
+        Return dg.EndEdit()
+    End Function
+
     ''' <summary>Clicks the first button of the window whose text is one of the given texts.</summary>
     Public Shared Sub Press(f As Control, ParamArray texts() As String)
         For Each b In Find(Of Button)(f)

@@ -17,17 +17,36 @@ Public Class SessionTests
     <Fact>
     Public Sub EditsSavesAndDeletesSessions()
         Using p = Open()
-            Dim m = p.Main
-            Waehle(p, 1)
+            Dim m = p.Main ' the first session (internal speaker 1003) is selected as the tab opens
             m.tbSessionName.Text = "Workshop Instandhaltung"
             m.tbSessionOrt.Text = "Saal 3"
+            m.cbExternerVortragender.Checked = True
             m.tbExternerVortragender.Text = "Dr. Gast"
             Plugin.Modal(Sub() m.btnSave.PerformClick())
-            Assert.Equal("Workshop Instandhaltung|Saal 3|Dr. Gast|1", Plugin.Scalar("select concat_ws('|', name, ort, vortragender_text, isvortragenderextern) from t_evm_session where autoid=2"))
+            Assert.Equal("Workshop Instandhaltung|Saal 3|Dr. Gast|1", Plugin.Scalar("select concat_ws('|', name, ort, vortragender_pnr, vortragender_text, isvortragenderextern) from t_evm_session where autoid=1"))
             ' the last row: Mono's grid selects the row after a removed one before it drops it
             Plugin.Modal(Sub() Plugin.ClickCell(m.dgSession, "colSessionDelete", 1))
             Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_session where autoid=2"))
             Assert.Equal(1, m.dgSession.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SessionTimesAreAddedInOrder()
+        Using p = Open()
+            Plugin.Modal(Sub() p.Main.btnSessionZeitenEdit.PerformClick(),
+                         Sub(f)
+                             Dim d = CType(f, SessionZeitenEdit)
+                             Assert.False(Plugin.EditCell(d.dgSessionTime, "colZeitBis", 0, "08:00")) ' before 09:00
+                             Assert.Equal("ZeitVon muss niedriger als ZeitBis sein!", d.dgSessionTime.Rows(0).ErrorText)
+                             d.dgSessionTime.CancelEdit()
+                             d.btnAddTime.PerformClick()
+                             Assert.True(Plugin.EditCell(d.dgSessionTime, "colZeitVon", 2, "13:00"))
+                             Assert.True(Plugin.EditCell(d.dgSessionTime, "colZeitBis", 2, "14:00"))
+                             d.btnSave.PerformClick()
+                             d.Close()
+                         End Sub)
+            Assert.Equal("09:00:00-10:30:00,11:00:00-12:30:00,13:00:00-14:00:00", Plugin.Scalar("select group_concat(concat(zeitvon, '-', zeitbis) order by zeitvon) from t_evm_sessiontime where tagid=1"))
         End Using
     End Sub
 

@@ -14,14 +14,6 @@ Public Class TeilnehmerTests
         dg.EndEdit()
     End Sub
 
-    ''' <summary>Types the text into the cell and leaves it.</summary>
-    Private Shared Sub EditCell(dg As DataGridView, col As String, row As Integer, text As String)
-        dg.CurrentCell = dg.Rows(row).Cells(col)
-        dg.BeginEdit(True)
-        dg.EditingControl.Text = text
-        dg.EndEdit()
-    End Sub
-
     ''' <summary>Clicks the person's details (two bookings listed) and documents column (the documents window of the key).</summary>
     Private Shared Sub DetailsAndDocuments(dg As DataGridView, pnr As String, docColumn As String, docTitle As String)
         Plugin.ClickCell(dg, "colDetails", RowOf(dg, "pnr", pnr))
@@ -82,7 +74,7 @@ Public Class TeilnehmerTests
                              Tick(u.dgzuw, "pnr", "1005")
                              u.cmbStatus.SelectedValue = 3
                              u.cmdzuw.PerformClick()
-                             EditCell(u.dgzuw, "colAZ", RowOf(u.dgzuw, "pnr", "1002"), "AZ-7")
+                             Plugin.EditCell(u.dgzuw, "colAZ", RowOf(u.dgzuw, "pnr", "1002"), "AZ-7")
                              u.cmdSave.PerformClick()
                              u.cmbFilter.SelectedValue = 3
                              Assert.Equal(2, u.dgzuw.Rows.Count)
@@ -102,8 +94,8 @@ Public Class TeilnehmerTests
             p.SelectNode(0, 0)
             Dim dg = p.Main.dgAnzeige
             Dim r = RowOf(dg, "pnr", "1003")
-            EditCell(dg, "colBemerkung", r, "vegetarisch")
-            EditCell(dg, "colZusatz", r, "Rollstuhl")
+            Plugin.EditCell(dg, "colBemerkung", r, "vegetarisch")
+            Plugin.EditCell(dg, "colZusatz", r, "Rollstuhl")
             Plugin.ClickCell(dg, "colMappe", r)
             Assert.Equal("vegetarisch", Zuw("bemerkung", 1, "1003"))
             Assert.Equal("Rollstuhl", Zuw("zusatzinfo", 1, "1003"))
