@@ -342,7 +342,10 @@ Partial Public Class EVMMain
             RemoveImportZusatzData()
 
             ' Each LoadStruktur method only adds columns. Without clearing them here, columns from
-            ' the previous node would pile up.
+            ' the previous node would pile up. The grid goes back to its first cell and then keeps
+            ' none: a cell left in edit, or one scrolled to the right, fails the clearing.
+            If dgAnzeige.Rows.Count > 0 Then dgAnzeige.CurrentCell = dgAnzeige.Rows(0).Cells(0)
+            dgAnzeige.CurrentCell = Nothing
             dgAnzeige.Columns.Clear()
 
             cmnuBestaetigung.Enabled = False

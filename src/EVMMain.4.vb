@@ -22,9 +22,9 @@ Partial Public Class EVMMain
         dt = FMEventmanagement.GetTageZuTermin(m_ds, terminID)
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
 
-            cbTerminTag.DataSource = dt
             cbTerminTag.DisplayMember = "Datum"
             cbTerminTag.ValueMember = "AutoID"
+            cbTerminTag.DataSource = dt
         Else
             ' DataSource must be cleared before Items.Clear. Changing Items while a DataSource is
             ' bound raises an exception.
@@ -325,10 +325,10 @@ Partial Public Class EVMMain
                             ' condition, so it stays in the table as a cancelled entry.
                             sql = "update t_evm_kurs_pnr_zuw set statusid=" & EnumStatusSchulung.Abgemeldet & " where autoid=@zuwid"
                             m_ds.ExcecuteNonQuery(sql, m_ds.GetNewParameter("@zuwid", rowView("zuwid")))
-                            ' This removes every entry of the course (by kursid) that still has
-                            ' status Warteliste, not only the clicked row.
-                            sql = "delete from t_evm_kurs_pnr_zuw where kursid=@kursid and statusid=" & EnumStatusSchulung.Warteliste
-                            m_ds.ExcecuteNonQuery(sql, m_ds.GetNewParameter("@kursid", rowView("kursid")))
+                            ' This removes the person's other entries of the course (by kursid)
+                            ' that still have status Warteliste; other persons stay waiting.
+                            sql = "delete from t_evm_kurs_pnr_zuw where kursid=@kursid and pnr=@pnr and statusid=" & EnumStatusSchulung.Warteliste
+                            m_ds.ExcecuteNonQuery(sql, m_ds.GetNewParameter("@kursid", rowView("kursid")), m_ds.GetNewParameter("@pnr", rowView("pnr")))
                             LoadDatenWarteliste()
                             MsgBox("Person erfolgreich entfernt", MsgBoxStyle.Information)
                         End If

@@ -22,6 +22,7 @@ Partial Public Class EVMMain
             ' none, numbering starts at 101. A missing folder throws here and aborts the whole
             ' run.
             arquox8 = IO.Directory.GetFiles(strSaveP, (TORTERIO.BLL.FMCommon.ToX8Date(Now) + "*"))
+            Array.Sort(arquox8)
 
             Dim filename As String
 
@@ -30,7 +31,7 @@ Partial Public Class EVMMain
                     ' Skips the separator and the eight date characters, then reads the
                     ' three-digit number. Example: folder "D:\tmp\Schulungen" (17 characters)
                     ' gives index 26, so "…\<date>103_…" yields 103 + 1 = 104. The value comes
-                    ' from the last file GetFiles returns. Non-digit characters there fail the
+                    ' from the last file by name. Non-digit characters there fail the
                     ' conversion and end in the outer Catch.
                     rCount = filename.ToString.Substring(strSaveP.Length + 9, 3) + 1
                 Next

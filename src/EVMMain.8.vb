@@ -146,6 +146,9 @@ Partial Public Class EVMMain
                 dr = DirectCast(dgSession.Rows(e.RowIndex).DataBoundItem, DataRowView)
                 If dgSession.Columns(e.ColumnIndex).Name = "colSessionDelete" Then
                     If MsgBox("Wollen Sie den Eintrag wirklich löschen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information) = MsgBoxResult.Yes Then
+                        ' While the row goes, Mono's grid raises SelectionChanged on a shifted or empty
+                        ' row; the editor is filled from the selected row once it is gone.
+                        RemoveHandler dgSession.SelectionChanged, AddressOf DgSession_SelectionChanged
                         ' An empty SessionId means the row was added in the grid and never stored.
                         ' Such a row only needs to be removed locally.
                         If dr("SessionId").ToString <> "" Then
@@ -157,6 +160,8 @@ Partial Public Class EVMMain
                         Else
                             dr.Delete()
                         End If
+                        AddHandler dgSession.SelectionChanged, AddressOf DgSession_SelectionChanged
+                        DgSession_SelectionChanged(Nothing, Nothing)
                     End If
                 ElseIf dgSession.Columns(e.ColumnIndex).Name = "colSessionVerschieben" Then
 

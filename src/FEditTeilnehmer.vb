@@ -303,7 +303,7 @@ Public Class FEditTeilnehmer
             End If
 
             Dim selector As New BLL.Persons.PersonSelector(personen, 4, m_ds, "T_FMS_PERSON")
-            If selector.ShowSelector(Me) Then
+            If selector.ShowSelector(Me) = DialogResult.OK Then
                 ' Set Tag before Text: assigning Text raises TbBegleitpersonName_TextChanged,
                 ' which reads Tag to rebuild the roommate list. The trailing separator is trimmed
                 ' so that list gets no empty entry.

@@ -263,6 +263,7 @@ Namespace Global.TORTERIO.BLL
             dr("terminid") = TerminAutoid
             SaveRow(ds, "T_EVM_SESSION", If(IsNew, Nothing, dr("SessionId")), dr, "terminid", "tagid", "name", "kategorien", "zuskategorien", "beschreibung", "ort",
                     "maxteilnehmer", "maxteilnehmerpassiv", "vortragender_pnr", "vortragender_text", "isvortragenderextern", "sessiontimeid")
+            If IsNew Then dr("SessionId") = LastInsertId(ds)
         End Sub
 
         Public Shared Sub DeleteSession(ByVal ds As TORTERIODataSource, ByVal SessionId As Integer)

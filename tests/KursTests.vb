@@ -72,7 +72,7 @@ Public Class KursTests
         End Using
     End Sub
 
-    ''' <summary>The Öffentlich check box of a course row writes the flag at once.</summary>
+    ''' <summary>The Öffentlich check box of a course row writes the flag at once; the grid reloads for the next node.</summary>
     <Fact>
     Public Sub WritesPublicFlagFromGrid()
         Using p As New Plugin
@@ -81,6 +81,13 @@ Public Class KursTests
             Click(p.Main.dgAnzeige, "colCHKOeffentlich", 1)
             Click(p.Main.dgAnzeige, "colCHKOeffentlich", 0)
             Assert.Equal("False,True", String.Join(",", Plugin.Ds.RunQuery("select isoeffentlich from t_evm_kurse where autoid<3 order by autoid").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+            ' the ticked cell, or one far to the right, is still current when the next node clears the columns
+            p.SelectNode(0)
+            Assert.Equal(2, p.Main.dgAnzeige.Rows.Count)
+            p.Main.dgAnzeige.CurrentCell = p.Main.dgAnzeige.Rows(0).Cells(11)
+            p.SelectNode()
+            Assert.Equal(2, p.Main.dgAnzeige.Rows.Count)
+            Assert.Contains("colCHKOeffentlich", p.Main.dgAnzeige.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
         End Using
     End Sub
 

@@ -36,10 +36,13 @@ Public Class RechnungTests
             Tick(p, "1002")
             Rechnung(p, 101)
             Meldung()
+            For n = 102 To 120 ' the number follows the highest, in whatever order the folder lists them
+                File.WriteAllText(Path.Combine(d, Now.ToString("yyyyMMdd") & n & "_X.doc"), "")
+            Next
             Tick(p, "1002", "1004")
-            Rechnung(p, 102, 101)
+            Rechnung(p, 121, 101)
             Assert.Contains("Speichern NICHT möglich da es das Dokument bereits gibt.", Meldung())
-            Assert.Single(Namen(d))
+            Assert.Equal(20, Namen(d).Length)
         End Using
     End Sub
 

@@ -24,10 +24,12 @@ Public Class SessionTests
             m.tbExternerVortragender.Text = "Dr. Gast"
             Plugin.Modal(Sub() m.btnSave.PerformClick())
             Assert.Equal("Workshop Instandhaltung|Saal 3|Dr. Gast|1", Plugin.Scalar("select concat_ws('|', name, ort, vortragender_pnr, vortragender_text, isvortragenderextern) from t_evm_session where autoid=1"))
-            ' the last row: Mono's grid selects the row after a removed one before it drops it
-            Plugin.Modal(Sub() Plugin.ClickCell(m.dgSession, "colSessionDelete", 1))
-            Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_session where autoid=2"))
+            ' not the last row: the editor then shows the one that is left, and Save keeps it as it is
+            Plugin.Modal(Sub() Plugin.ClickCell(m.dgSession, "colSessionDelete", 0))
             Assert.Equal(1, m.dgSession.Rows.Count)
+            Assert.Equal("Workshop Wartungsplanung", m.tbSessionName.Text)
+            Plugin.Modal(Sub() m.btnSave.PerformClick())
+            Assert.Equal("2|Workshop Wartungsplanung|Raum 2|Prof. Max Extern", Plugin.Scalar("select group_concat(concat_ws('|', autoid, name, ort, vortragender_text)) from t_evm_session"))
         End Using
     End Sub
 
@@ -54,6 +56,7 @@ Public Class SessionTests
     Public Sub NewSessionStoresInternalSpeaker()
         Using p = Open()
             Dim m = p.Main
+            Assert.Equal({"", "09:00 - 10:30", "11:00 - 12:30"}, m.cbTime.Items.Cast(Of DataRowView).Select(Function(r) r("Zeit")))
             m.btnSessionAdd.PerformClick()
             Waehle(p, 2)
             m.tbSessionName.Text = "Neu"
@@ -68,6 +71,9 @@ Public Class SessionTests
             Plugin.Modal(Sub() m.btnSave.PerformClick())
             Assert.Equal("1002;|0", Plugin.Scalar("select concat_ws('|', vortragender_pnr, vortragender_text, isvortragenderextern) from t_evm_session where name='Neu' and tagid=1"))
             Assert.Equal(3L, Plugin.Scalar("select count(*) from t_evm_session"))
+            ' the saved new session carries its id: deleting it removes it from the database
+            Plugin.Modal(Sub() Plugin.ClickCell(m.dgSession, "colSessionDelete", 2))
+            Assert.Equal(0L, Plugin.Scalar("select count(*) from t_evm_session where name='Neu'"))
         End Using
     End Sub
 

@@ -138,6 +138,14 @@ Public Class TeilnehmerTests
             Assert.Equal("102", Zuw("LiegId_Hotel", 1, "1004"))
             Assert.Equal("Spätanreise", Zuw("bemerkung", 1, "1004"))
             Assert.Equal("10 Prozent", dg.Rows(RowOf(dg, "pnr", "1004")).Cells("colRabatt").Value)
+            ' a cancelled person selector keeps the companion
+            Plugin.Modal(Sub() Plugin.ClickCell(dg, "colTeilnehmerBearbeiten", RowOf(dg, "pnr", "1002")),
+                         Sub(f)
+                             CType(f, FEditTeilnehmer).btnPersonSelector.PerformClick()
+                             CType(f, FEditTeilnehmer).btSpeichern.PerformClick()
+                         End Sub,
+                         Sub(f) Plugin.Press(f, "Abbrechen"))
+            Assert.Equal("1006;|Pichler Franz", Zuw("concat_ws('|', BegleitpersonPNR, Begleitpersonen)", 1, "1002"))
             ' a company has no PNR: the dialog opens all the same
             Plugin.Modal(Sub() Plugin.ClickCell(dg, "colTeilnehmerBearbeiten", RowOf(dg, "firmenid", 3)), Sub(f) CType(f, FEditTeilnehmer).btBeenden.PerformClick())
         End Using
@@ -180,11 +188,13 @@ Public Class TeilnehmerTests
     Public Sub RemovesFromWaitingListOnlyWhenConfirmed()
         Using p As New Plugin
             Dim dg = p.Main.dgWarteliste
+            Plugin.Ds.ExcecuteNonQuery("insert into t_evm_kurs_pnr_zuw (kursid, terminid, pnr, statusid) values (1, 2, '1001', 8)") ' waits for the same course
             Plugin.Modal(Sub() Plugin.ClickCell(dg, "colZuw", RowOf(dg, "pnr", "1005")), Sub(f) Plugin.Press(f, "No", "Nein"))
             Assert.Equal(8, CInt(Zuw("statusid", 1, "1005")))
             Plugin.Modal(Sub() Plugin.ClickCell(dg, "colZuw", RowOf(dg, "pnr", "1005")))
             Assert.Equal(3, CInt(Zuw("statusid", 1, "1005")))
-            Assert.Equal(0, dg.Rows.Count)
+            Assert.Equal(8, CInt(Zuw("statusid", 2, "1001")))
+            Assert.Equal("1001", dg.Rows.Cast(Of DataGridViewRow).Single.Cells("colPNR").Value)
         End Using
     End Sub
 
