@@ -21,7 +21,7 @@ Namespace TORTERIO.BLL
 
         Public Sub AddTextboxColumnToDG(dg As DataGridView, name As String, header As String, dataProp As String, Optional maxInputLength As Integer = 32767,
                                                Optional width As Integer = 100, Optional autoSize As DataGridViewAutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None,
-                                               Optional [readOnly] As Boolean = True, Optional visible As Boolean = True, Optional format As String = "",
+                                               Optional [readOnly] As Boolean = False, Optional visible As Boolean = True, Optional format As String = "",
                                                Optional alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.MiddleLeft, Optional toolTip As String = Nothing)
             Dim col As New DataGridViewTextBoxColumn With {.MaxInputLength = maxInputLength, .ToolTipText = toolTip}
             col.DefaultCellStyle.Format = format
@@ -143,10 +143,11 @@ Namespace TORTERIO.BLL
             For Each col As DataGridViewColumn In dg.Columns
                 col.Width = PropertyService.Get(Key(plugin, view, uid, col.Name, "Width"), col.Width)
             Next
-            ' Only saved positions are set, in ascending order.
-            Dim saved = dg.Columns.Cast(Of DataGridViewColumn).Select(Function(c) New With {c, .Index = PropertyService.Get(Key(plugin, view, uid, c.Name, "Index"), -1)})
-            For Each s In saved.Where(Function(x) x.Index >= 0).OrderBy(Function(x) x.Index).ToList
-                s.c.DisplayIndex = Math.Min(dg.Columns.Count - 1, s.Index)
+            ' Every column goes to the end, in the saved order (a column without one keeps its place). .NET shifts the
+            ' others on the last place; Mono renumbers all columns and breaks a tie at random, so there it goes past it.
+            Dim last As Integer = If(Type.GetType("Mono.Runtime") Is Nothing, dg.Columns.Count - 1, dg.Columns.Count)
+            For Each c In dg.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(x) PropertyService.Get(Key(plugin, view, uid, x.Name, "Index"), x.DisplayIndex)).ToList
+                c.DisplayIndex = last
             Next
         End Sub
     End Class

@@ -1,4 +1,4 @@
-' Plain stand-in for the host's report window (TORTERIO.BLL.DRARALIO.FReports): runs no report engine; it shows the report name, the parameters and the data it was handed.
+' Plain stand-in for the host's report window (TORTERIO.BLL.DRARALIO.FReports): runs no report engine; it shows the report name, the parameters and the data: the persons of @pnrs, as the plug-in's handler returns them.
 Imports System.Data.Common
 
 Namespace TORTERIO.BLL.DRARALIO
@@ -51,6 +51,7 @@ Namespace TORTERIO.BLL.DRARALIO
         Public Property SQLParameters As New ReportParameters
 
         Private ReadOnly m_Info As String
+        Private ReadOnly m_Connection As DbConnection
         Private ReadOnly lbl As New TextBox With {.Dock = DockStyle.Top, .Multiline = True, .ReadOnly = True, .Height = 110}
         Private ReadOnly dg As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
 
@@ -59,13 +60,33 @@ Namespace TORTERIO.BLL.DRARALIO
             Text = "Bericht"
             Size = New Size(800, 600)
             m_Info = "Berichtspfad: " & reportPath & vbCrLf & "Verbindung: " & connectionName & vbCrLf & "Schlüssel: " & String.Join(", ", keys) & vbCrLf & "Benutzer: " & userName
+            m_Connection = connection
             Controls.Add(dg)
             Controls.Add(lbl)
+            ' Mono paints no image cell that holds DBNull: such a cell shows no image.
+            AddHandler dg.CellFormatting, Sub(s, a)
+                                              If IsDBNull(a.Value) AndAlso TypeOf dg.Columns(a.ColumnIndex) Is DataGridViewImageColumn Then a.Value = Nothing : a.FormattingApplied = True
+                                          End Sub
         End Sub
 
-        ''' <summary>Hands an empty data set to UpdateReportDataSetEvent and shows what the handler returns.</summary>
+        ''' <summary>
+        ''' Hands the report's data to UpdateReportDataSetEvent and shows what the handler returns: the persons of the
+        ''' parameter @pnrs (PNRs joined by commas), else an empty table.
+        ''' </summary>
         Public Sub RunReport()
             Dim e As New UpdateReportDataSetEventArgs With {.ReportName = SelectedReport, .Data = New DataTable(SelectedReport)}
+            If SQLParameters.ContainsKey("@pnrs") Then
+                Using cmd = m_Connection.CreateCommand()
+                    cmd.CommandText = "select * from T_FMS_PERSON where find_in_set(pnr, @pnrs) order by ident"
+                    Dim p = cmd.CreateParameter()
+                    p.ParameterName = "@pnrs"
+                    p.Value = SQLParameters("@pnrs")
+                    cmd.Parameters.Add(p)
+                    Using rd = cmd.ExecuteReader()
+                        e.Data.Load(rd)
+                    End Using
+                End Using
+            End If
             RaiseEvent UpdateReportDataSetEvent(Me, e)
             Text = "Bericht " & SelectedReport
             lbl.Text = "Bericht: " & SelectedReport & " (Filter " & Filter.ToString & ")" & vbCrLf & m_Info & vbCrLf &

@@ -36,8 +36,7 @@ Public Class DokumentTests
                          Sub(f)
                              d.cmdAdd.PerformClick()
                              Plugin.ClickCell(d.dgDokUebersicht, "colAZ", 0)
-                             d.dgDokUebersicht.Rows(0).Cells("colAZ").Value = "AZ-7"
-                             d.dgDokUebersicht.EndEdit()
+                             Assert.True(Plugin.EditCell(d.dgDokUebersicht, "colAZ", 0, "AZ-7"))
                              d.BindingContext(d.dgDokUebersicht.DataSource).EndCurrentEdit() ' the row is left, as a click on Speichern does
                              d.cmdSave.PerformClick()
                              az = Plugin.Scalar("select az from t_doc_ext")

@@ -41,6 +41,21 @@ Public Class ReportTests
             Next
             Assert.Equal("Anwenderseminar_Login", Berichte(Sub() m.cmnLoginAS2016.PerformClick()).Single.SelectedReport)
             Assert.Equal("Feedbackbogen_CDay", Berichte(Sub() m.FeedbackbogenCDay2019ToolStripMenuItem.PerformClick()).Single.SelectedReport)
+            ' the agenda's data are the ticked persons; with a web URL each gets the QR code of its link, without one none (the table still paints)
+            Dim old = PropertyService.Get("RKVView.WebURL", "")
+            Try
+                For Each url In {"http://localhost/rkv/", ""}
+                    PropertyService.Set("RKVView.WebURL", url)
+                    Plugin.Modal(Sub() m.CDayPersönlicheAgendaToolStripMenuItem.PerformClick())
+                    Dim r = Application.OpenForms.OfType(Of FReports).Single
+                    Dim g = Plugin.Find(Of DataGridView)(r).First
+                    Assert.Equal({"1003", "1002"}, CType(g.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("pnr").ToString))
+                    Assert.All(g.Rows.Cast(Of DataGridViewRow), Sub(x) Assert.Equal(url <> "", TypeOf x.Cells("QRCode").FormattedValue Is Drawing.Image))
+                    r.Close()
+                Next
+            Finally
+                PropertyService.Set("RKVView.WebURL", old)
+            End Try
         End Using
     End Sub
 

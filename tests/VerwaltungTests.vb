@@ -39,14 +39,24 @@ Public Class VerwaltungTests
             Dim col = dg.Columns(dg.Columns.Count - 1)
             Dim breite = col.Width
             col.Width = breite + 37
+            Dim reihenfolge = Function() dg.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name).ToList
+            Dim vorher = reihenfolge()
+            Dim pnr = dg.Columns("colpnr").DisplayIndex ' pnr and Dstnrzk change places
+            dg.Columns("colpnr").DisplayIndex = dg.Columns("colDstnrzk").DisplayIndex
+            dg.Columns("colDstnrzk").DisplayIndex = pnr
+            Dim gespeichert = reihenfolge()
             Plugin.Modal(Sub() p.Main.btnSaveView.PerformClick())
             Try
                 p.SelectNode(0)
                 p.SelectNode(0, 0)
                 Assert.Equal(breite + 37, dg.Columns(col.Name).Width)
+                Assert.Equal(gespeichert, reihenfolge())
             Finally
                 dg.Columns(col.Name).Width = breite
                 Plugin.Modal(Sub() p.Main.btnSaveView.PerformClick())
+                For i = 0 To vorher.Count - 1 ' the order saved as it was
+                    TORTERIO.BLL.FMWPFLayer.SaveListenansicht(Plugin.Ds, EVMMain.ProvidedName, "Uebersicht", DRARALIOSecure.DRARALIOSecurityProvider.CurrentUser.ID, vorher(i), "Index", CStr(i))
+                Next
             End Try
         End Using
     End Sub
