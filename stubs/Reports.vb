@@ -51,7 +51,7 @@ Namespace TORTERIO.BLL.DRARALIO
         Public Property SQLParameters As New ReportParameters
 
         Private ReadOnly m_Info As String
-        Private ReadOnly m_Connection As DbConnection
+        Private ReadOnly m_ConnectionName As String
         Private ReadOnly lbl As New TextBox With {.Dock = DockStyle.Top, .Multiline = True, .ReadOnly = True, .Height = 110}
         Private ReadOnly dg As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
 
@@ -60,7 +60,7 @@ Namespace TORTERIO.BLL.DRARALIO
             Text = "Bericht"
             Size = New Size(800, 600)
             m_Info = "Berichtspfad: " & reportPath & vbCrLf & "Verbindung: " & connectionName & vbCrLf & "Schlüssel: " & String.Join(", ", keys) & vbCrLf & "Benutzer: " & userName
-            m_Connection = connection
+            m_ConnectionName = connectionName
             Controls.Add(dg)
             Controls.Add(lbl)
             ' Mono paints no image cell that holds DBNull: such a cell shows no image.
@@ -76,16 +76,9 @@ Namespace TORTERIO.BLL.DRARALIO
         Public Sub RunReport()
             Dim e As New UpdateReportDataSetEventArgs With {.ReportName = SelectedReport, .Data = New DataTable(SelectedReport)}
             If SQLParameters.ContainsKey("@pnrs") Then
-                Using cmd = m_Connection.CreateCommand()
-                    cmd.CommandText = "select * from T_FMS_PERSON where find_in_set(pnr, @pnrs) order by ident"
-                    Dim p = cmd.CreateParameter()
-                    p.ParameterName = "@pnrs"
-                    p.Value = SQLParameters("@pnrs")
-                    cmd.Parameters.Add(p)
-                    Using rd = cmd.ExecuteReader()
-                        e.Data.Load(rd)
-                    End Using
-                End Using
+                Dim ds = TORTERIO.XMLStructure.XMLProject.ActiveProject.GetDataSource(m_ConnectionName)
+                e.Data = ds.RunQuery("select * from T_FMS_PERSON where find_in_set(pnr, @pnrs) order by ident", ds.GetNewParameter("@pnrs", SQLParameters("@pnrs")))
+                e.Data.TableName = SelectedReport
             End If
             RaiseEvent UpdateReportDataSetEvent(Me, e)
             Text = "Bericht " & SelectedReport
