@@ -135,6 +135,10 @@ Partial Public Class EVMMain
                 cmnKursAdd.Visible = False
                 cmnKursDel.Visible = False
                 cmnKursEdit.Visible = False
+                cmnTerminDel.Visible = False
+                cmnTerminEdit.Visible = False
+                cmnTerminAdd.Visible = False
+                cmnTerminCopy.Visible = False
                 cmdTerminAdd.Visible = False
                 cmdTerminEdit.Visible = False
                 cmdKursAdd.Visible = False

@@ -152,6 +152,7 @@ Partial Public Class EVMMain
                         Dim frmZU As FZuweisung = New FZuweisung(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), cntAngemeldete, CInt((rowView("teilnehmermax"))))
                         frmZU.StartPosition = FormStartPosition.CenterParent
                         frmZU.ShowDialog()
+                        frmZU.Dispose()
                         ' Course dates, person overview and waiting list are reloaded whatever the
                         ' dialog result was.
                         LoadDatenTermin(CInt(rowView("autoidkurs")))
@@ -161,6 +162,7 @@ Partial Public Class EVMMain
                         Dim frmZUUebersicht As FUebersichtZuw = New FUebersichtZuw(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), m_pluginmanager)
                         frmZUUebersicht.StartPosition = FormStartPosition.CenterParent
                         frmZUUebersicht.ShowDialog()
+                        frmZUUebersicht.Dispose()
                         LoadDatenTermin(CInt(rowView("autoidkurs")))
                         LoadDatenPersUebersicht()
                         LoadDatenWarteliste()
@@ -223,6 +225,7 @@ Partial Public Class EVMMain
                                                       m_ds.GetNewParameter("@firmenid", fm.AuswahlID),
                                                       m_ds.GetNewParameter("@aid", rowView("autoid")))
                             End If
+                            fm.Dispose()
                             ' Reloads participants for the row's own terminid, not for m_terminid.
                             LoadDatenTeilnehmer(rowView("terminid"))
                         End If

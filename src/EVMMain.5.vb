@@ -201,17 +201,17 @@ Partial Public Class EVMMain
             ' SelectedNode.
             If selectedTree.SelectedNode IsNot targetNode Then
                 selectedTree.SelectedNode = targetNode
-                Dim TempNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
-                ' Walk up from the target through its parents. If the dragged node is among them,
-                ' the drop would move a node into its own subtree, so it is refused.
-                Do Until targetNode Is Nothing
-                    If targetNode Is TempNode Then
-                        e.Effect = DragDropEffects.None
-                        Return
-                    End If
-                    targetNode = targetNode.Parent
-                Loop
             End If
+            Dim TempNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
+            ' Walk up from the target through its parents, on every event. If the dragged node is
+            ' among them, the drop would move a node into its own subtree, so it is refused.
+            Do Until targetNode Is Nothing
+                If targetNode Is TempNode Then
+                    e.Effect = DragDropEffects.None
+                    Return
+                End If
+                targetNode = targetNode.Parent
+            Loop
             e.Effect = DragDropEffects.Move
         End If
     End Sub
@@ -223,29 +223,33 @@ Partial Public Class EVMMain
             ' DragOver keeps SelectedNode on the node under the cursor, so it is the drop target
             ' here.
             Dim targetNode As TreeNode = selectedTree.SelectedNode
+            ' A date stands for its course; a course dropped onto itself stays where it is.
+            If targetNode IsNot Nothing AndAlso targetNode.Level = 2 Then targetNode = targetNode.Parent
+            If targetNode Is droppedNodeTemp Then Return
 
             ' The dragged node is detached first, so targetNode.Index below is read from the list
             ' without it. Dragging index 0 onto index 2 leaves the target at index 1, and
             ' inserting there puts the dragged course in front of the target.
             droppedNodeTemp.Remove()
             If targetNode Is Nothing Then
-                selectedTree.Nodes.Add(droppedNodeTemp)
+                ' Below the last node: the course goes to the end of the courses.
+                trvSchulung.Nodes(0).Nodes.Add(droppedNodeTemp)
             Else
                 trvSchulung.Nodes(0).Nodes.Insert(targetNode.Index, droppedNodeTemp)
-
-                'kurse neu sortieren
-                Dim newSort As Integer = DOC_WID_PERSDOC
-                ' Every course under the root is renumbered in tree order in steps of
-                ' DOC_WID_PERSDOC, starting at that value. With three courses the sort values
-                ' become 10, 20 and 30, whatever they were before.
-                For Each k As TreeNode In trvSchulung.Nodes(0).Nodes
-                    Dim dr As DataRow = k.Tag
-                    Dim CmdString As String = "update t_evm_kurse set sortierung=" & newSort & " where autoid=" & dr("autoid")
-                    m_ds.ExcecuteNonQuery(CmdString)
-                    newSort += DOC_WID_PERSDOC
-                Next
-
             End If
+
+            'kurse neu sortieren
+            Dim newSort As Integer = DOC_WID_PERSDOC
+            ' Every course under the root is renumbered in tree order in steps of
+            ' DOC_WID_PERSDOC, starting at that value. With three courses the sort values
+            ' become 10, 20 and 30, whatever they were before.
+            For Each k As TreeNode In trvSchulung.Nodes(0).Nodes
+                Dim dr As DataRow = k.Tag
+                Dim CmdString As String = "update t_evm_kurse set sortierung=" & newSort & " where autoid=" & dr("autoid")
+                m_ds.ExcecuteNonQuery(CmdString)
+                newSort += DOC_WID_PERSDOC
+            Next
+
             droppedNodeTemp.EnsureVisible()
             selectedTree.SelectedNode = droppedNodeTemp
         End If

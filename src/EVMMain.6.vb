@@ -39,8 +39,8 @@ Partial Public Class EVMMain
             Dim diag As Rechnungscount
 
             diag = New Rechnungscount(rCount)
-            diag.ShowDialog()
             diag.StartPosition = FormStartPosition.CenterParent
+            If diag.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' The user can overwrite the proposed start number before any file is created.
             rCount = diag.RechCnt
 
@@ -65,8 +65,8 @@ Partial Public Class EVMMain
                             End If
                             count += 1
                         Next
-                        ' Slashes would otherwise add folder levels to the target path.
-                        fn = fn.Replace("/", "_").Replace("\", "_")
+                        ' Slashes would otherwise add folder levels to the target path, and a colon makes it invalid.
+                        fn = fn.Replace("/", "_").Replace("\", "_").Replace(":", "_")
 
                         Dim tr As DataRow
                         tr = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(m_ds, CInt(rv.Item("terminid")))
@@ -76,7 +76,7 @@ Partial Public Class EVMMain
                         Dim f1 As String = strReportPath + "\Rechnung.dotx"
 
 
-                        Dim f2 As String = strSaveP + "\" + p1 + "_" + fn + "_" & tr.Item("KursKurzbezeichnung") & "_" & rv.Item("ident").ToString.Replace(" ", "") & ".doc"
+                        Dim f2 As String = strSaveP + "\" + p1 + "_" + fn + "_" & tr.Item("KursKurzbezeichnung").ToString.Replace("/", "_").Replace("\", "_").Replace(":", "_") & "_" & rv.Item("ident").ToString.Replace(" ", "") & ".doc"
                         ' Incremented before the copy and the Word work, so a row that fails later
                         ' still uses up its number.
                         rCount += 1
@@ -101,46 +101,54 @@ Partial Public Class EVMMain
                         ' Late-bound Word instance, one per invoice, closed again by Quit after
                         ' saving.
                         appword = CreateObject("Word.Application")
-                        Dim objDoc
-                        objDoc = appword.Documents.Open(f2)
+                        Try
+                            Dim objDoc
+                            objDoc = appword.Documents.Open(f2)
 
-                        appword.Visible = True
-                        objDoc.activate()
+                            appword.Visible = True
+                            objDoc.activate()
 
-                        ' Each bookmark must exist in the template. A missing one throws, is
-                        ' reported by the inner Catch, and the loop continues with the next row.
-                        ' Range.Text replaces the bookmark's contents.
-                        objDoc.Bookmarks.Item("FirmaName").Range.Text = vbCrLf & rv.Item("Rechnungsfirma").ToString()
+                            ' Each bookmark must exist in the template. A missing one throws, is
+                            ' reported by the inner Catch, and the loop continues with the next row.
+                            ' Range.Text replaces the bookmark's contents.
+                            objDoc.Bookmarks.Item("FirmaName").Range.Text = vbCrLf & rv.Item("Rechnungsfirma").ToString()
 
-                        ' The postcode is followed by a space only when present. The UID line is
-                        ' added only when a UID number exists.
-                        objDoc.Bookmarks.Item("FirmaAdresse").Range.Text = rv.Item("Rechnungsadresse").ToString() & vbCrLf &
-                            If((rv.Item("plz") IsNot Nothing AndAlso rv.Item("plz").ToString() <> ""), rv.Item("plz").ToString() & " ", "") & rv.Item("ort").ToString() &
-                            If((rv.Item("uidnummer") IsNot Nothing AndAlso rv.Item("uidnummer").ToString() <> ""), vbCrLf & "UID: " & rv.Item("uidnummer").ToString(), "")
+                            ' The postcode is followed by a space only when present. The UID line is
+                            ' added only when a UID number exists.
+                            objDoc.Bookmarks.Item("FirmaAdresse").Range.Text = rv.Item("Rechnungsadresse").ToString() & vbCrLf &
+                                If((rv.Item("plz") IsNot Nothing AndAlso rv.Item("plz").ToString() <> ""), rv.Item("plz").ToString() & " ", "") & rv.Item("ort").ToString() &
+                                If((rv.Item("uidnummer") IsNot Nothing AndAlso rv.Item("uidnummer").ToString() <> ""), vbCrLf & "UID: " & rv.Item("uidnummer").ToString(), "")
 
 
-                        Dim sEmail As String = ""
-                        sEmail = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, rv.Item("PNR"), False, "")
-                        ' Precedence is the invoice email first, then the person's email from the
-                        ' PNR, otherwise empty.
-                        If Not IsDBNull(rv.Item("Rechnungsemail")) AndAlso rv.Item("Rechnungsemail").ToString() <> "" Then
-                            objDoc.Bookmarks.Item("Email").Range.Text = rv.Item("Rechnungsemail")
-                        ElseIf sEmail.ToString() <> String.Empty Then
-                            objDoc.Bookmarks.Item("Email").Range.Text = sEmail
-                        Else
-                            objDoc.Bookmarks.Item("Email").Range.Text = ""
-                        End If
-                        objDoc.Bookmarks.Item("TitelTeilnehmer").Range.Text = ""
-                        objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = rv.Item("ident")
-                        objDoc.Bookmarks.Item("Titel2Teilnehmer").Range.Text = ""
-                        Dim von As String = TORTERIO.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminvon"))) & " - " & TORTERIO.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminBis")))
-                        objDoc.Bookmarks.Item("NameKurs").Range.Text = tr.Item("KursKurzbezeichnung") & "   -   " & von
-                        ' Always two decimal places.
-                        objDoc.Bookmarks.Item("Kosten").Range.Text = FormatNumber(rv.Item("preis"), 2)
+                            Dim sEmail As String = ""
+                            sEmail = TORTERIO.BLL.FMCommon.GetEmailFromPNR(m_ds, rv.Item("PNR"), False, "")
+                            ' Precedence is the invoice email first, then the person's email from the
+                            ' PNR, otherwise empty.
+                            If Not IsDBNull(rv.Item("Rechnungsemail")) AndAlso rv.Item("Rechnungsemail").ToString() <> "" Then
+                                objDoc.Bookmarks.Item("Email").Range.Text = rv.Item("Rechnungsemail")
+                            ElseIf sEmail.ToString() <> String.Empty Then
+                                objDoc.Bookmarks.Item("Email").Range.Text = sEmail
+                            Else
+                                objDoc.Bookmarks.Item("Email").Range.Text = ""
+                            End If
+                            objDoc.Bookmarks.Item("TitelTeilnehmer").Range.Text = ""
+                            objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = rv.Item("ident")
+                            objDoc.Bookmarks.Item("Titel2Teilnehmer").Range.Text = ""
+                            Dim von As String = TORTERIO.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminvon"))) & " - " & TORTERIO.BLL.FMCommon.ToX8Date(CDate(tr.Item("terminBis")))
+                            objDoc.Bookmarks.Item("NameKurs").Range.Text = tr.Item("KursKurzbezeichnung") & "   -   " & von
+                            ' Always two decimal places.
+                            objDoc.Bookmarks.Item("Kosten").Range.Text = FormatNumber(rv.Item("preis"), 2)
 
-                        objDoc.save()
-                        objDoc.Close()
-                        objDoc = Nothing
+                            objDoc.save()
+                            objDoc.Close()
+                            objDoc = Nothing
+                        Catch
+                            ' Word is quit without saving and the unfinished copy removed, so
+                            ' that a later run writes it anew.
+                            appword.Quit(0)
+                            IO.File.Delete(f2)
+                            Throw
+                        End Try
 
                         appword.Quit()
 
@@ -333,7 +341,7 @@ Partial Public Class EVMMain
         Try
 
             Dim fBD As FolderBrowserDialog = New FolderBrowserDialog()
-            fBD.ShowDialog()
+            If fBD.ShowDialog() <> DialogResult.OK Then Exit Sub
             TORTERIO.PropertyService.Set(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", fBD.SelectedPath)
             TORTERIO.PropertyService.Save()
         Catch ex As Exception
@@ -345,7 +353,7 @@ Partial Public Class EVMMain
         Try
 
             Dim fBD As FolderBrowserDialog = New FolderBrowserDialog()
-            fBD.ShowDialog()
+            If fBD.ShowDialog() <> DialogResult.OK Then Exit Sub
             TORTERIO.PropertyService.Set(Of String)("RKVView.Eventmanagement.SavePathRechnung", fBD.SelectedPath)
             TORTERIO.PropertyService.Save()
         Catch ex As Exception

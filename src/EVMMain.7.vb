@@ -139,7 +139,7 @@ Partial Public Class EVMMain
             End If
 
         Catch ex As Exception
-
+            TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Aufbereiten der Berichtsdaten " & vbNewLine & ex.Message, ex)
         End Try
 
     End Sub

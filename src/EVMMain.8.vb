@@ -34,7 +34,7 @@ Partial Public Class EVMMain
         ' Without this, edits to the current row would not count as Modified and would not be
         ' saved. The handler ignores sender and e, so Nothing is passed.
         DgSession_RowLeave(Nothing, Nothing)
-        drSelect = Me.dgSession.SelectedRows.Item(0)
+        If Me.dgSession.SelectedRows.Count > 0 Then drSelect = Me.dgSession.SelectedRows.Item(0)
         Dim dt As DataTable = dgSession.DataSource
         For Each dr As DataRow In dt.Rows
             ' Added rows are inserted and Modified rows are updated. Deleted rows never reach this
@@ -169,6 +169,11 @@ Partial Public Class EVMMain
             End If
             m_AllowRowLeaveEvent = True
         Catch ex As Exception
+            ' Row leave and selection are handled again, whichever line failed (removing first
+            ' keeps the selection handler from being added twice).
+            m_AllowRowLeaveEvent = True
+            RemoveHandler dgSession.SelectionChanged, AddressOf DgSession_SelectionChanged
+            AddHandler dgSession.SelectionChanged, AddressOf DgSession_SelectionChanged
             LogHandler.ShowError(GetType(EVMMain), "Fehler beim Löschen einer Session " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
@@ -308,7 +313,7 @@ Partial Public Class EVMMain
             Next
 
             For Each dr As DataRow In dt.Rows
-                If Not IsDBNull(dr.Item("HotelName")) Then
+                If Not IsDBNull(dr.Item("HotelName")) AndAlso dr.Item("HotelName").ToString <> "" Then
                     If dr.Item("HotelBegleitungPNR").ToString = "" Then
                         If Not ZimmerProHotel(CType(dr.Item("HotelName"), String)).Contains(CType(dr.Item("PNR"), String)) Then
                             ZimmerProHotel(CType(dr.Item("HotelName"), String)).Add(CType(dr.Item("PNR"), String))

@@ -42,48 +42,57 @@ Partial Public Class EVMMain
                                 Dim objDoc As Object
 
                                 objWord = CreateObject("Word.Application")
-                                objDoc = objWord.Documents.Open(tSaveFilePfad)
-                                objWord.Visible = True
-                                objDoc.Activate()
+                                Try
+                                    objDoc = objWord.Documents.Open(tSaveFilePfad)
+                                    objWord.Visible = True
+                                    objDoc.Activate()
 
-                                ' Each bookmark named here must exist in the template. Setting
-                                ' Range.Text replaces the bookmark's content.
-                                objDoc.Bookmarks.Item("DatumShort").Range.Text = Now.ToShortDateString
-                                objDoc.Bookmarks.Item("TitelTeilnehmer").Range.Text = drv("Titel").ToString.TrimEnd
-                                objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = drv("ident")
-                                objDoc.Bookmarks.Item("Titel2Teilnehmer").Range.Text = drv("Titel2").ToString
+                                    ' Each bookmark named here must exist in the template. Setting
+                                    ' Range.Text replaces the bookmark's content.
+                                    objDoc.Bookmarks.Item("DatumShort").Range.Text = Now.ToShortDateString
+                                    objDoc.Bookmarks.Item("TitelTeilnehmer").Range.Text = drv("Titel").ToString.TrimEnd
+                                    objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = drv("ident")
+                                    objDoc.Bookmarks.Item("Titel2Teilnehmer").Range.Text = drv("Titel2").ToString
 
-                                Dim termindr As DataRow = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(Me.m_ds, drv("terminid"))
-                                objDoc.Bookmarks.Item("NameKurs").Range.Text = termindr("KursLangbezeichnung")
-                                objDoc.Bookmarks.Item("NameKurs2").Range.Text = termindr("KursLangbezeichnung")
+                                    Dim termindr As DataRow = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(Me.m_ds, drv("terminid"))
+                                    objDoc.Bookmarks.Item("NameKurs").Range.Text = termindr("KursLangbezeichnung")
+                                    objDoc.Bookmarks.Item("NameKurs2").Range.Text = termindr("KursLangbezeichnung")
 
-                                Dim tdatumvon As Date = termindr("terminvon")
-                                Dim tdatumBis As Date = termindr("terminBis")
-                                ' The course date uses a fixed dd.MM.yyyy pattern, while
-                                ' DatumShort follows the current culture's short date format.
-                                objDoc.Bookmarks.Item("DatumKurs").Range.Text = tdatumvon.ToString("dd.MM.yyyy")
+                                    Dim tdatumvon As Date = termindr("terminvon")
+                                    Dim tdatumBis As Date = termindr("terminBis")
+                                    ' The course date uses a fixed dd.MM.yyyy pattern, while
+                                    ' DatumShort follows the current culture's short date format.
+                                    objDoc.Bookmarks.Item("DatumKurs").Range.Text = tdatumvon.ToString("dd.MM.yyyy")
 
-                                objDoc.Bookmarks.Item("AZ").Range.Text = drv("AZ").ToString
-                                objDoc.Bookmarks.Item("Abteilung").Range.Text = drv("dstnrzk").ToString
-                                ' Both menu items share this handler, and the action depends on
-                                ' the sender's Name, so renaming either item silently disables its
-                                ' branch.
-                                If sender.name = "cmnuAbsageWord" Then
-                                    objDoc.Save()
-                                ElseIf sender.name = "cmnuAbsagePDF" Then
-                                    ' 17 is Word's PDF export format.
-                                    Dim Format As Object = 17
-                                    ' The PDF goes into the save folder with the .doc base name,
-                                    ' for example "K01_Dr.A.B.doc" becomes "K01_Dr.A.B.pdf".
-                                    objDoc.ExportAsFixedFormat(Path.Combine(tFileSavePfad, Path.GetFileNameWithoutExtension(tSaveFilePfad) & ".pdf"), Format)
-                                    tReturnMessage &= "Speichern als PDF" & vbCrLf
-                                End If
+                                    objDoc.Bookmarks.Item("AZ").Range.Text = drv("AZ").ToString
+                                    objDoc.Bookmarks.Item("Abteilung").Range.Text = drv("dstnrzk").ToString
+                                    ' Both menu items share this handler, and the action depends on
+                                    ' the sender's Name, so renaming either item silently disables its
+                                    ' branch.
+                                    If sender.name = "cmnuAbsageWord" Then
+                                        objDoc.Save()
+                                    ElseIf sender.name = "cmnuAbsagePDF" Then
+                                        ' 17 is Word's PDF export format.
+                                        Dim Format As Object = 17
+                                        ' The PDF goes into the save folder with the .doc base name,
+                                        ' for example "K01_Dr.A.B.doc" becomes "K01_Dr.A.B.pdf".
+                                        objDoc.ExportAsFixedFormat(Path.Combine(tFileSavePfad, Path.GetFileNameWithoutExtension(tSaveFilePfad) & ".pdf"), Format)
+                                        tReturnMessage &= "Speichern als PDF" & vbCrLf
+                                    End If
 
-                                ' The document is closed and Word quit before the .doc is deleted,
-                                ' because the file cannot be deleted while Word still holds it
-                                ' open.
-                                objDoc.Close
-                                objDoc = Nothing
+                                    ' The document is closed and Word quit before the .doc is deleted,
+                                    ' because the file cannot be deleted while Word still holds it
+                                    ' open. 0 closes without saving, so Word asks nothing after
+                                    ' the PDF export.
+                                    objDoc.Close(0)
+                                    objDoc = Nothing
+                                Catch
+                                    ' Word is quit without saving and the unfinished copy removed, so
+                                    ' that a later run writes it anew.
+                                    objWord.Quit(0)
+                                    IO.File.Delete(tSaveFilePfad)
+                                    Throw
+                                End Try
 
                                 objWord.Quit
                                 If sender.name = "cmnuAbsagePDF" Then
@@ -124,12 +133,12 @@ Partial Public Class EVMMain
             Dim tSaveFilePfad As String = ""
             ' Example with kurskurz "K01" and ident "Dr. A. B.". Without a company the trailing
             ' dots are trimmed and spaces removed, giving "K01_Dr.A.B.doc". With Rechnungsfirma
-            ' "Firma GmbH" no trimming is done, giving "K01_Dr.A.B._Firma.doc". Only the branch
-            ' without a company replaces ":" with "_".
+            ' "Firma GmbH" no trimming is done, giving "K01_Dr.A.B._Firma.doc". Both branches
+            ' replace ":" with "_".
             If arrRF(0) = String.Empty Then
                 tSaveFilePfad = tFileSavePfad & "\" & drv("kurskurz").ToString & "_" & drv("ident").ToString.TrimEnd("."c).ToString.Replace(" ", "").Replace(":", "_") & ".doc"
             Else
-                tSaveFilePfad = tFileSavePfad & "\" & drv("kurskurz").ToString & "_" & drv("ident").ToString.Replace(" ", "") & "_" & arrRF(0) & ".doc"
+                tSaveFilePfad = tFileSavePfad & "\" & drv("kurskurz").ToString & "_" & drv("ident").ToString.Replace(" ", "").Replace(":", "_") & "_" & arrRF(0).Replace(":", "_") & ".doc"
             End If
             Return tSaveFilePfad
         Catch ex As Exception
@@ -202,23 +211,30 @@ Partial Public Class EVMMain
             End If
             IO.File.Copy(sTemplate, sSaveFilePfad)
             Dim termindr As DataRow = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(Me.m_ds, drv("terminid"))
-            Dim objWord As Object = CreateObject("Word.Application")
-            Dim objDoc As Object = objWord.Documents.Open(sSaveFilePfad)
-            objDoc.Bookmarks.Item("DatumShort").Range.Text = Now.ToShortDateString
-            objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = drv("ident").ToString
-            objDoc.Bookmarks.Item("NameKurs").Range.Text = termindr("KursLangbezeichnung").ToString
-            objDoc.Bookmarks.Item("DatumKurs").Range.Text = CDate(termindr("terminvon")).ToString("dd.MM.yyyy") & " - " & CDate(termindr("terminBis")).ToString("dd.MM.yyyy")
-            objDoc.Bookmarks.Item("Ort").Range.Text = termindr("seminarort").ToString
-            For i As Integer = 0 To Zusatz.Length - 2 Step 2
-                objDoc.Bookmarks.Item(Zusatz(i)).Range.Text = Zusatz(i + 1)
-            Next
             Dim sPDFPfad As String = Path.Combine(sSavePfad, Path.GetFileNameWithoutExtension(sSaveFilePfad) & "." & sFormat)
-            If bPDF Then
-                objDoc.ExportAsFixedFormat(sPDFPfad, 17)
-            Else
-                objDoc.Save()
-            End If
-            objDoc.Close()
+            Dim objWord As Object = CreateObject("Word.Application")
+            Try
+                Dim objDoc As Object = objWord.Documents.Open(sSaveFilePfad)
+                objDoc.Bookmarks.Item("DatumShort").Range.Text = Now.ToShortDateString
+                objDoc.Bookmarks.Item("NameTeilnehmer").Range.Text = drv("ident").ToString
+                objDoc.Bookmarks.Item("NameKurs").Range.Text = termindr("KursLangbezeichnung").ToString
+                objDoc.Bookmarks.Item("DatumKurs").Range.Text = CDate(termindr("terminvon")).ToString("dd.MM.yyyy") & " - " & CDate(termindr("terminBis")).ToString("dd.MM.yyyy")
+                objDoc.Bookmarks.Item("Ort").Range.Text = termindr("seminarort").ToString
+                For i As Integer = 0 To Zusatz.Length - 2 Step 2
+                    objDoc.Bookmarks.Item(Zusatz(i)).Range.Text = Zusatz(i + 1)
+                Next
+                If bPDF Then
+                    objDoc.ExportAsFixedFormat(sPDFPfad, 17)
+                Else
+                    objDoc.Save()
+                End If
+                objDoc.Close(0)
+            Catch
+                ' As in the cancellation: Word quit without saving, the unfinished copy removed.
+                objWord.Quit(0)
+                IO.File.Delete(sSaveFilePfad)
+                Throw
+            End Try
             objWord.Quit()
             If bPDF Then IO.File.Delete(sSaveFilePfad)
             sMeldung &= "Die Bestätigung wurde gespeichert. " & If(bPDF, sPDFPfad, sSaveFilePfad) & vbCrLf

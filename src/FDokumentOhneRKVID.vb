@@ -107,6 +107,7 @@ Public Class FDokumentOhneRKVID
 
 
             End If
+            j.Dispose()
         Catch ex As Exception
             TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
         End Try
@@ -148,6 +149,8 @@ Public Class FDokumentOhneRKVID
 
     Private Sub dgDokUebersicht_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgDokUebersicht.CellClick
         Try
+            ' The row header has column index -1 and no column.
+            If e.ColumnIndex < 0 Then Exit Sub
             Select Case dgDokUebersicht.Columns(e.ColumnIndex).Name
                 Case "colDokname", "colAZ", "colKurzinfo"
                     cmdSave.Enabled = True

@@ -103,6 +103,8 @@ Public Class FEditTeilnehmer
     Private Sub BtSpeichern_Click(sender As Object, e As EventArgs) Handles btSpeichern.Click
         Try
             Dim valid As Boolean = True
+            ' The row is changed only as an edit, kept when the input is valid and cancelled when not.
+            m_dr.BeginEdit()
             ' Stored as text, e.g. 31.01.2020. The constructor turns that text back into a date.
             m_dr("Eingangsdatum") = dtpAnmeldedatum.Value.ToString("dd.MM.yyyy")
             m_dr("Hotel") = chkHatHotel.Checked
@@ -158,8 +160,7 @@ Public Class FEditTeilnehmer
                 End If
 
 
-                ' When this check fails, the fields above have already been written into m_dr, and
-                ' they stay there although nothing is saved.
+                ' When this check fails, the fields written into m_dr are cancelled below.
                 If cbRabattEinheit.SelectedItem Is Nothing Then
                     valid = False
                     MsgBox("Der Gutschrift muss eine Einheit zugewiesen sein!", MsgBoxStyle.Exclamation)
@@ -182,8 +183,10 @@ Public Class FEditTeilnehmer
             m_dr("BilduTonmittschnitt") = cbBilduTonmitschnitt.Checked
 
             If valid Then
+                m_dr.EndEdit()
                 BLL.FMEventmanagement.UpdateTeilnehmerInfos(m_ds, m_dr)
             Else
+                m_dr.CancelEdit()
                 Exit Sub
             End If
 

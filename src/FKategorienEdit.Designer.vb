@@ -54,6 +54,7 @@ Partial Class FKategorienEdit
         Me.dgKategories.AllowUserToAddRows = False
         Me.dgKategories.AllowUserToDeleteRows = False
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.Cornsilk
+        Me.dgKategories.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.dgKategories.BackgroundColor = System.Drawing.Color.White
         Me.dgKategories.BorderStyle = System.Windows.Forms.BorderStyle.None
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -63,6 +64,7 @@ Partial Class FKategorienEdit
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(185, Byte), Integer), CType(CType(151, Byte), Integer))
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgKategories.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.dgKategories.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.TableLayoutPanel1.SetColumnSpan(Me.dgKategories, 2)
         Me.dgKategories.DefaultCellBehavior = TORTERIO.ADGV.ADGVColumnHeaderCellBehavior.ColumnHeaderHasNoCheckBox
@@ -73,6 +75,7 @@ Partial Class FKategorienEdit
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgKategories.DefaultCellStyle = DataGridViewCellStyle3
         Me.dgKategories.DefaultDateTimeGrouping = TORTERIO.ADGV.ADGVFilterMenuDateTimeGrouping.GroupByYear
         Me.dgKategories.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgKategories.EnableHeadersVisualStyles = False

@@ -207,7 +207,7 @@ Public Class FKursAdd
     Private Sub imgKategorie_Click(sender As Object, e As EventArgs) Handles imgKategorie.Click
         Try
             Dim ssw As New BLL.FDocAddSchlagwort(m_ds, BLL.DRARALIO.enumSchlagwort.sbKategorie, tbKategorie.Text.ToString, "")
-            If ssw.ShowDialog = 0 Then Exit Sub
+            If ssw.ShowDialog <> DialogResult.OK Then Exit Sub
             tbKategorie.Text = ssw.Schlagwort
 
         Catch ex As Exception

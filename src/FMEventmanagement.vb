@@ -279,6 +279,7 @@ Namespace Global.TORTERIO.BLL
         Public Shared Sub InsertUpdateSessionTime(ByVal ds As TORTERIODataSource, ByVal row As DataRow, ByVal TagID As Integer)
             row("tagid") = TagID
             SaveRow(ds, "T_EVM_SESSIONTIME", If(IsDBNull(row("autoid")), Nothing, row("autoid")), row, "tagid", "zeitvon", "zeitbis")
+            If IsDBNull(row("autoid")) Then row("autoid") = LastInsertId(ds)
         End Sub
 
         Public Shared Sub DeleteSessionTime(ByVal ds As TORTERIODataSource, ByVal row As DataRowView)

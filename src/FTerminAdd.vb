@@ -99,7 +99,7 @@ Public Class FTerminAdd
                 LoadDatenDgTermin()
 
                 'Bereits hinzugefügte Termine auswählen
-                Dim stAddedDates As String = myRow.Item("AddedDates").ToString
+                Dim stAddedDates As String = If(myRow Is Nothing, "", myRow.Item("AddedDates").ToString)
                 ' AddedDates uses the same comma list format that cmdSave builds. For example,
                 ' "12,15" ticks the rows with TerminID 12 and 15.
                 If stAddedDates <> "" Then
@@ -296,6 +296,7 @@ Public Class FTerminAdd
                 If f.DialogResult = DialogResult.OK Then
                     LoadDatenDg()
                 End If
+                f.Dispose()
             ElseIf m_enumTerminStatus = EnumTerminStatus.Neu Then
                 MsgBox("Termin Bitte zuerst speichern", MsgBoxStyle.Information)
             End If
@@ -313,9 +314,9 @@ Public Class FTerminAdd
                 Dim dt As Date = CDate(dtpVon.Value.ToString)
                 Dim weekday As Integer = dt.DayOfWeek
                 ' DayOfWeek counts Sunday as 0 and Friday as 5, so this moves the end date to the
-                ' Friday of the start date's week. For example, a Wednesday start (3) gets two
-                ' days added and a Sunday start (0) gets five.
-                dtpBis.Value = dt.AddDays(5 - weekday)
+                ' next Friday from the start date on. For example, a Wednesday start (3) gets two
+                ' days added, a Sunday start (0) gets five and a Saturday start (6) gets six.
+                dtpBis.Value = dt.AddDays((5 - weekday + 7) Mod 7)
             End If
         Catch ex As Exception
             LogHandler.ShowError(GetType(FTerminAdd), "Fehler beim Setzen des Bis Datum " & vbCrLf & ex.Message, ex)

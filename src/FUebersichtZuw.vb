@@ -254,6 +254,7 @@ Public Class FUebersichtZuw
             Dim fManagTeilnehmer As New FZuweisung(m_ds, m_KursID, m_TerminID, 0, 0)
             fManagTeilnehmer.StartPosition = FormStartPosition.CenterParent
             fManagTeilnehmer.ShowDialog()
+            fManagTeilnehmer.Dispose()
             ' Reloads after the dialog closes, whatever its result, so new participants appear.
             LoadDaten()
         Catch ex As Exception

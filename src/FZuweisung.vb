@@ -56,6 +56,10 @@ Public Class FZuweisung
 
     Private Sub LoadDatenPers()
         Try
+            ' The ticks that the reload clears are taken off the assigned count again.
+            For Each r As DataGridViewRow In dgPers.Rows
+                If r.Cells("colCHK").EditedFormattedValue = True Then lbzugew.Text = lbzugew.Text - 1
+            Next
             Dim sSql As String
 
             ' The constant columns feed the bound link column (details) and checkbox column (chk),

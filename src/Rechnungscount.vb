@@ -6,9 +6,8 @@ Public Class Rechnungscount
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
-        m_rechcnt = rechnt
-        ' Values outside the box's range of 101 to 1000 make NumericUpDown throw
-        ' ArgumentOutOfRangeException here.
+        ' Values outside the box's range of 101 to 1000 are set to its nearest bound.
+        m_rechcnt = Math.Min(Math.Max(rechnt, NumericUpDown1.Minimum), NumericUpDown1.Maximum)
         NumericUpDown1.Value = m_rechcnt
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
 
@@ -25,6 +24,8 @@ Public Class Rechnungscount
     End Property
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' OK tells the caller to go on; closing the window otherwise cancels the invoices.
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 

@@ -55,28 +55,33 @@ Public Class SessionZeitenEdit
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Dim dt As DataTable = dgSessionTime.DataSource
         Dim BoolRefresh As Boolean = False
+        Dim BoolFehler As Boolean = False
         If Not dt Is Nothing Then
             If dt.Rows.Count > 0 Then
-                ' Only Added or Modified rows are written. An empty time stops the loop, but rows
-                ' already written stay saved. A failing row is logged and the loop goes on.
+                ' Only Added or Modified rows are written, and each is marked unchanged once
+                ' written. An empty time stops the loop, but rows already written stay saved. A
+                ' failing row is logged and the loop goes on.
                 For Each row As DataRow In dt.Rows
                     If row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Modified Then
                         Try
                             If Not IsDBNull(row("ZeitVon")) AndAlso Not IsDBNull(row("ZeitBis")) Then
                                 BLL.FMEventmanagement.InsertUpdateSessionTime(m_ds, row, m_TagID)
+                                row.AcceptChanges()
                                 BoolRefresh = True
                             Else
                                 MsgBox("Zeit kann nicht Null sein.", MsgBoxStyle.Exclamation)
+                                BoolFehler = True
                                 Exit For
                             End If
                         Catch ex As Exception
+                            BoolFehler = True
                             LogHandler.ShowError(GetType(EVMMain), "Fehler beim Speichern " & ex.Message, ex)
                         End Try
                     End If
                 Next
-                ' Reloading replaces the table, so saved rows lose their Added or Modified state.
-                ' Unsaved edits are dropped too.
-                If BoolRefresh Then
+                ' Reloading replaces the table. It runs only when every row was saved, so that the
+                ' rows not saved keep their edits in the grid.
+                If BoolRefresh AndAlso Not BoolFehler Then
                     LoadDataFromDT()
                     MsgBox("Speichern war erfolgreich", MsgBoxStyle.Information)
                     btnSave.Enabled = False

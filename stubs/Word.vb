@@ -6,10 +6,17 @@ Namespace Word
 
     <ProgId("Word.Application")>
     Public Class Application
+        ''' <summary>The instances not quit yet, as Word processes would still be running.</summary>
+        Public Shared Property Running As Integer
         Public Property Visible As Boolean
         Public ReadOnly Property Documents As New Documents
 
-        Public Sub Quit()
+        Public Sub New()
+            Running += 1
+        End Sub
+
+        Public Sub Quit(Optional saveChanges As Object = Nothing)
+            Running -= 1
         End Sub
     End Class
 
@@ -44,7 +51,7 @@ Namespace Word
             SaveAs(outputFileName)
         End Sub
 
-        Public Sub Close()
+        Public Sub Close(Optional saveChanges As Object = Nothing)
         End Sub
     End Class
 

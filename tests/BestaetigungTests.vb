@@ -131,6 +131,21 @@ Public Class BestaetigungTests
             MitKunde("DRARALIO", Sub() Plugin.Modal(Sub() p.Main.cmnuAbsageWord.PerformClick()))
             Assert.Equal({"AWS_GruberClaudia_Alpen.doc", "AWS_GruberClaudia_Alpen.pdf"}, Namen(d))
             Meldung()
+            ' a bookmark missing in the template: Word is quit and the unfinished copy removed
+            Ordner(Pfad)
+            Dim vorlage = Path.Combine(PlugInLib.PlugInManager.AppDataPath, "Templates", "Absage_DRARALIO.dotx")
+            Dim text = File.ReadAllText(vorlage)
+            Dim laufend = Word.Application.Running
+            File.WriteAllText(vorlage, text.Replace("[AZ]", ""))
+            Try
+                MitKunde("DRARALIO", Sub() Plugin.Modal(Sub() p.Main.cmnuAbsageWord.PerformClick()))
+            Finally
+                File.WriteAllText(vorlage, text)
+            End Try
+            Assert.Equal(laufend, Word.Application.Running)
+            Assert.Empty(Namen(d))
+            Assert.Contains("Die Textmarke AZ", p.Errors.ToString)
+            p.Errors.GetStringBuilder.Clear()
         End Using
     End Sub
 

@@ -35,6 +35,8 @@ Public Class DokumentTests
             Plugin.Modal(Sub() d.ShowDialog(),
                          Sub(f)
                              d.cmdAdd.PerformClick()
+                             ' a click on the row header, as .NET's grid reports it (Mono's raises no CellClick there)
+                             GetType(FDokumentOhneRKVID).GetMethod("dgDokUebersicht_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.dgDokUebersicht, New DataGridViewCellEventArgs(-1, 0)})
                              Plugin.ClickCell(d.dgDokUebersicht, "colAZ", 0)
                              Assert.True(Plugin.EditCell(d.dgDokUebersicht, "colAZ", 0, "AZ-7"))
                              d.BindingContext(d.dgDokUebersicht.DataSource).EndCurrentEdit() ' the row is left, as a click on Speichern does

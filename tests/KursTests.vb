@@ -69,6 +69,26 @@ Public Class KursTests
             Assert.Equal("GRUND:10,AWS:20,BRAND:30", String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
             p.Main.chkAktivKurs.Checked = True
             Assert.Equal({"Grundschulung Facility Management", "Anwenderseminar", "Brandschutzschulung"}, tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            ' onto a date: in front of its course; onto itself: nothing moves; below the last node: to the end
+            p.SelectNode(1, 0)
+            p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(2)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            Dim sortierung = Function() String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+            Assert.Equal("GRUND:10,BRAND:20,AWS:30", sortierung())
+            p.SelectNode(0)
+            p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            tree.SelectedNode = Nothing
+            p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            Assert.Equal("BRAND:10,AWS:20,GRUND:30", sortierung())
+            Assert.Equal(1, tree.Nodes.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HidesDateCommandsAboveLevel100()
+        Using p As New Plugin("mayr")
+            Dim node = p.SelectNode(0, 0)
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p.Main.trvSchulung, {New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0)})
+            Assert.Equal({False, False, False, False}, {p.Main.cmnTerminAdd, p.Main.cmnTerminEdit, p.Main.cmnTerminDel, p.Main.cmnTerminCopy}.Select(Function(i) i.Available))
         End Using
     End Sub
 

@@ -13,9 +13,11 @@ Public Class Plugin
     Public ReadOnly Window As Form
     Public ReadOnly Errors As New StringWriter
 
-    Public Sub New()
+    ''' <param name="user">Signs in this user of the seed instead of the host's.</param>
+    Public Sub New(Optional user As String = Nothing)
         Host.Program.Setup()
         ResetDatabase()
+        If user IsNot Nothing Then DRARALIOSecure.DRARALIOSecurityProvider.Login(Ds, user)
         TORTERIO.LogHandler.Silent = True
         Console.SetError(Errors)
         Main = New EVMMain With {.PlugInManager = New TORTERIO.PlugInLib.PlugInManager, .Dock = DockStyle.Fill}

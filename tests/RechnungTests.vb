@@ -33,6 +33,7 @@ Public Class RechnungTests
     Public Sub NumbersOnFromTodaysInvoicesAndStopsAtAnExistingFile()
         Using p As New Plugin
             Dim d = Ordner(Pfad)
+            File.WriteAllText(Path.Combine(d, Now.ToString("yyyyMMdd") & "000_X.doc"), "") ' 1 is below the box's range: 101 is proposed
             Tick(p, "1002")
             Rechnung(p, 101)
             Meldung()
@@ -42,7 +43,7 @@ Public Class RechnungTests
             Tick(p, "1002", "1004")
             Rechnung(p, 121, 101)
             Assert.Contains("Speichern NICHT möglich da es das Dokument bereits gibt.", Meldung())
-            Assert.Equal(20, Namen(d).Length)
+            Assert.Equal(21, Namen(d).Length)
         End Using
     End Sub
 

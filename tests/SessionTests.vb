@@ -30,6 +30,8 @@ Public Class SessionTests
             Assert.Equal("Workshop Wartungsplanung", m.tbSessionName.Text)
             Plugin.Modal(Sub() m.btnSave.PerformClick())
             Assert.Equal("2|Workshop Wartungsplanung|Raum 2|Prof. Max Extern", Plugin.Scalar("select group_concat(concat_ws('|', autoid, name, ort, vortragender_text)) from t_evm_session"))
+            m.dgSession.ClearSelection() ' Save with no row selected
+            Plugin.Modal(Sub() m.btnSave.PerformClick())
         End Using
     End Sub
 
@@ -45,10 +47,14 @@ Public Class SessionTests
                              d.btnAddTime.PerformClick()
                              Assert.True(Plugin.EditCell(d.dgSessionTime, "colZeitVon", 2, "13:00"))
                              Assert.True(Plugin.EditCell(d.dgSessionTime, "colZeitBis", 2, "14:00"))
+                             d.btnAddTime.PerformClick() ' a row without its end time stays in the grid, the other is saved once
+                             Assert.True(Plugin.EditCell(d.dgSessionTime, "colZeitVon", 3, "15:00"))
+                             d.btnSave.PerformClick()
+                             Assert.True(Plugin.EditCell(d.dgSessionTime, "colZeitBis", 3, "16:00"))
                              d.btnSave.PerformClick()
                              d.Close()
                          End Sub)
-            Assert.Equal("09:00:00-10:30:00,11:00:00-12:30:00,13:00:00-14:00:00", Plugin.Scalar("select group_concat(concat(zeitvon, '-', zeitbis) order by zeitvon) from t_evm_sessiontime where tagid=1"))
+            Assert.Equal("09:00:00-10:30:00,11:00:00-12:30:00,13:00:00-14:00:00,15:00:00-16:00:00", Plugin.Scalar("select group_concat(concat(zeitvon, '-', zeitbis) order by zeitvon) from t_evm_sessiontime where tagid=1"))
         End Using
     End Sub
 

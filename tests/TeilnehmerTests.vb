@@ -173,6 +173,10 @@ Public Class TeilnehmerTests
             Assert.Equal(1, CInt(Zuw("statusid", 2, "1002")))
             Assert.Equal(1, CInt(Zuw("statusid", 2, "1006")))
             Assert.Equal("102", Zuw("LiegId_Hotel", 1, "1002"))
+            Plugin.Ds.ExcecuteNonQuery("update t_evm_hotel set name='' where liegid='101'") ' 1003's hotel has no name: not counted
+            p.SelectNode(0)
+            p.SelectNode(0, 0)
+            Assert.Equal("Parkhotel: (1/1)", p.Main.lbHotelZimmerbelegt.Text)
         End Using
     End Sub
 

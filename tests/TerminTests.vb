@@ -38,6 +38,9 @@ Public Class TerminTests
             Plugin.Modal(Sub() p.Main.cmdTerminAdd.PerformClick(),
                          Sub(f)
                              Dim d = CType(f, FTerminAdd)
+                             Dim samstag = Date.Today.AddDays(13 - Date.Today.DayOfWeek)
+                             d.dtpVon.Value = samstag ' ends on the next Friday
+                             Assert.Equal(samstag.AddDays(6), d.dtpBis.Value.Date)
                              d.cbBeschreibung.Text = ""
                              d.cmdSave.PerformClick()
                              d.cmdAddTage.PerformClick()

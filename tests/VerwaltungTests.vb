@@ -16,6 +16,7 @@ Public Class VerwaltungTests
         Try
             Using p As New Plugin
                 Plugin.Modal(Sub() p.Main.cmnuPfadRechnung.PerformClick(), Sub(f) ChooseFolder(f, dir))
+                Plugin.Modal(Sub() p.Main.cmnuPfadRechnung.PerformClick(), Sub(f) Plugin.Press(f, "Cancel")) ' keeps the path
                 p.Main.cmdVerwaltung.PerformClick()
                 Assert.Equal(dir, p.Main.tbPfadRechnung.Text)
                 p.Main.cmsVerwaltung.Close()
