@@ -36,6 +36,8 @@ Partial Public Class EVMMain
         DgSession_RowLeave(Nothing, Nothing)
         If Me.dgSession.SelectedRows.Count > 0 Then drSelect = Me.dgSession.SelectedRows.Item(0)
         Dim dt As DataTable = dgSession.DataSource
+        ' Before a date's sessions are loaded there is nothing to save.
+        If dt Is Nothing Then Exit Sub
         For Each dr As DataRow In dt.Rows
             ' Added rows are inserted and Modified rows are updated. Deleted rows never reach this
             ' loop because CellContentClick writes deletions straight away and accepts them.

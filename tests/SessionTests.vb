@@ -36,6 +36,15 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub SaveBeforeAnyDateIsSelectedSavesNothing()
+        Using p As New Plugin
+            p.Main.TabControl1.SelectedTab = p.Main.TabSessionBearbeiten
+            p.Main.btnSave.PerformClick()
+            Assert.Equal(2L, Plugin.Scalar("select count(*) from t_evm_session"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SessionTimesAreAddedInOrder()
         Using p = Open()
             Plugin.Modal(Sub() p.Main.btnSessionZeitenEdit.PerformClick(),
