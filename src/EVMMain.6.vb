@@ -143,10 +143,7 @@ Partial Public Class EVMMain
                             objDoc.Close()
                             objDoc = Nothing
                         Catch
-                            ' Word is quit without saving and the unfinished copy removed, so
-                            ' that a later run writes it anew.
-                            appword.Quit(0)
-                            IO.File.Delete(f2)
+                            WordVerwerfen(appword, f2)
                             Throw
                         End Try
 

@@ -87,10 +87,7 @@ Partial Public Class EVMMain
                                     objDoc.Close(0)
                                     objDoc = Nothing
                                 Catch
-                                    ' Word is quit without saving and the unfinished copy removed, so
-                                    ' that a later run writes it anew.
-                                    objWord.Quit(0)
-                                    IO.File.Delete(tSaveFilePfad)
+                                    WordVerwerfen(objWord, tSaveFilePfad)
                                     Throw
                                 End Try
 
@@ -230,9 +227,7 @@ Partial Public Class EVMMain
                 End If
                 objDoc.Close(0)
             Catch
-                ' As in the cancellation: Word quit without saving, the unfinished copy removed.
-                objWord.Quit(0)
-                IO.File.Delete(sSaveFilePfad)
+                WordVerwerfen(objWord, sSaveFilePfad)
                 Throw
             End Try
             objWord.Quit()
@@ -244,6 +239,15 @@ Partial Public Class EVMMain
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' After a failure while Word fills a copy: quits Word without saving (0) and removes the
+    ''' unfinished copy, so that a later run writes it anew.
+    ''' </summary>
+    Private Shared Sub WordVerwerfen(objWord As Object, sKopie As String)
+        objWord.Quit(0)
+        IO.File.Delete(sKopie)
+    End Sub
 
     Private Sub TeilnehmerlisteAusdruckenToolStripMenuItem_Click(sender As Object, e As EventArgs)
 

@@ -58,6 +58,8 @@ Public Class KursTests
     Public Sub ReordersCoursesByDragAndDrop()
         Using p As New Plugin
             Dim tree = p.Main.trvSchulung
+            Dim sortierung = Function() String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+            Dim drop = Sub(n As TreeNode) p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(n), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
             Dim e As New DragEventArgs(New DataObject("text"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.None)
             p.Main.TreeView1_DragEnter(tree, e)
             Assert.Equal(DragDropEffects.None, e.Effect)
@@ -66,18 +68,17 @@ Public Class KursTests
             Assert.Equal(DragDropEffects.Move, e.Effect)
             p.SelectNode(0)
             p.Main.TreeView1_DragDrop(tree, e)
-            Assert.Equal("GRUND:10,AWS:20,BRAND:30", String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+            Assert.Equal("GRUND:10,AWS:20,BRAND:30", sortierung())
             p.Main.chkAktivKurs.Checked = True
             Assert.Equal({"Grundschulung Facility Management", "Anwenderseminar", "Brandschutzschulung"}, tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
             ' onto a date: in front of its course; onto itself: nothing moves; below the last node: to the end
             p.SelectNode(1, 0)
-            p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(2)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
-            Dim sortierung = Function() String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+            drop(tree.Nodes(0).Nodes(2))
             Assert.Equal("GRUND:10,BRAND:20,AWS:30", sortierung())
             p.SelectNode(0)
-            p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            drop(tree.Nodes(0).Nodes(0))
             tree.SelectedNode = Nothing
-            p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            drop(tree.Nodes(0).Nodes(0))
             Assert.Equal("BRAND:10,AWS:20,GRUND:30", sortierung())
             Assert.Equal(1, tree.Nodes.Count)
         End Using
