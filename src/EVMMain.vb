@@ -2,6 +2,12 @@ Imports TORTERIO
 Imports TORTERIO.PlugInLib
 Imports TORTERIO.XMLStructure
 Imports TORTERIO.BLL.DRARALIO
+Imports Microsoft.Win32
+Imports Microsoft.VisualBasic.FileIO.FileSystem
+Imports System.Net.Mail
+Imports System.Drawing.Drawing2D
+Imports RKVViewSelection.ISHBL
+Imports SelectionbyTreeview = RKVViewSelection.ISHBL.clsISHBL.SelectionbyTreeview
 
 <PlugInInfo("Eventmanagement", True, "Eventmanagement", False, "", True)>
 <SecurityInfo(New String() {"Eventmanagement", "Eventmanagement"})>
