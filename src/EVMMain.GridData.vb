@@ -33,8 +33,8 @@ Partial Public Class EVMMain
             FMCommon.AddTextboxColumnToDG(dgAnzeige, "colIdent", "Teilnehmer", "IdentMitAnzahl", 30, 210, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgAnzeige, "colDstnrzk", "Abteilung", "dstnrzk", 30, 220, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddDatumColumnToDG(dgAnzeige, "colEingangsdt", "Eingangsdatum", "eingangsdatum", 150, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft)
-            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colStatus", "Status", "statusbez", DOC_WID_PERSDOC, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colUnterkung", "Unterkunft", "Unterkunft", DOC_WID_PERSDOC, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colStatus", "Status", "statusbez", 10, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colUnterkung", "Unterkunft", "Unterkunft", 10, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddCheckboxColumnToDG(dgAnzeige, "colUnterkungCB", "hat Unterkunft", "Hotel", 80, DataGridViewAutoSizeColumnsMode.None, True, True, False)
             FMCommon.AddTextboxColumnToDG(dgAnzeige, "colHotelBegleitung", "HotelBegleitung", "HotelBegleitung", 30, 120, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddImageColumnToDG(dgAnzeige, "colDetails", My.Resources.Info, 25, "Personendetails")
@@ -42,12 +42,12 @@ Partial Public Class EVMMain
 
             FMCommon.AddImageColumnToDG(dgAnzeige, "colDokumenteTeilnehmer", My.Resources.AddDocument, 25, "Dokumente hinzufügen")
             FMCommon.AddImageColumnToDG(dgAnzeige, "colDokumenteTeilnehmerMitTerminID", My.Resources.AddDocument, 25, "Dokumente hinzufügen(Termin+PNR/FirmendID)")
-            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colFirma", "Rechnung/Firma", "rechnungsfirma", DOC_WID_PERSDOC, 150, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colFirma", "Rechnung/Firma", "rechnungsfirma", 10, 150, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddImageColumnToDG(dgAnzeige, "colFirmenzuw", My.Resources.verschieben, 25, Nothing)
             FMCommon.AddCheckboxColumnToDG(dgAnzeige, "colCHKRechnungGesendet", "Rechnung versendet", "RechnungGesendet", 80, DataGridViewAutoSizeColumnsMode.None, False, True, False)
             FMCommon.AddTextboxColumnToDG(dgAnzeige, "colRabatt", "Rabatt", "RabattEinheit", 100, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddCheckboxColumnToDG(dgAnzeige, "colMappe", "Mappe", "Mappe", 80, DataGridViewAutoSizeColumnsMode.None, False, True, False)
-            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colUnvertraeglichkeiten", "Allergene/Unverträglichkeiten", "Allergene", DOC_WID_PERSDOC, 150, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgAnzeige, "colUnvertraeglichkeiten", "Allergene/Unverträglichkeiten", "Allergene", 10, 150, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddCheckboxColumnToDG(dgAnzeige, "colBilduTonmittschnitt", "Bild- u. Tonmittschnitt", "BilduTonmittschnitt", 80, DataGridViewAutoSizeColumnsMode.None, False, True, False)
             FMCommon.AddCheckboxColumnToDG(dgAnzeige, "colVeroeffentlichungFirma", "Veröffentlichung Firma", "VeroeffentlichungFirma", 80, DataGridViewAutoSizeColumnsMode.None, False, True, False)
             FMCommon.AddCheckboxColumnToDG(dgAnzeige, "colMailBestaetigung", "Mailbestätigung", "MailBestaetigung", 80, DataGridViewAutoSizeColumnsMode.None, False, True, False)
@@ -71,7 +71,7 @@ Partial Public Class EVMMain
     ''' </summary>
     Private Sub LoadStrukturPersUebersicht()
         Try
-            FMCommon.AddTextboxColumnToDG(dgPers, "colPNR", "PNR", "pnr", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgPers, "colPNR", "PNR", "pnr", 10, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgPers, "colIdent", "Name", "ident", 100, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgPers, "colAbt", "Abteilung lang", "orgbez", 100, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgPers, "colAbt", "Abteilung kurz", "dstnrzk", 100, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
@@ -83,8 +83,8 @@ Partial Public Class EVMMain
     End Sub
     Private Sub LoadStrukturWarteliste()
         Try
-            FMCommon.AddTextboxColumnToDG(dgWarteliste, "colKurs", "Kurs", "kurslang", DOC_WID_PERSDOC, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgWarteliste, "colPNR", "PNR", "pnr", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgWarteliste, "colKurs", "Kurs", "kurslang", 10, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgWarteliste, "colPNR", "PNR", "pnr", 10, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgWarteliste, "colIdent", "Name", "ident", 100, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgWarteliste, "colLoginname", "Loginname", "User", 100, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
             FMCommon.AddTextboxColumnToDG(dgWarteliste, "colAbt", "Abteilung lang", "orgbez", 100, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
@@ -99,14 +99,14 @@ Partial Public Class EVMMain
     Private Sub LoadStrukturSession()
         Try
             FMCommon.AddImageColumnToDG(dgSession, "colSessionDelete", My.Resources.delete, 25, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colName", "Name", "Name", DOC_WID_PERSDOC, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colZeit", "Zeitspanne", "Zeit", DOC_WID_PERSDOC, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colKategorien", "Kategorien", "Kategorien", DOC_WID_PERSDOC, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colZusKat", "ZusKategorien", "ZusKategorien", DOC_WID_PERSDOC, 50, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colVortragender", "Vortragender", "Vortragender", DOC_WID_PERSDOC, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colOrt", "Ort", "Ort", DOC_WID_PERSDOC, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colMaxTeilnehmer", "Max.Teilnehmer", "MaxTeilnehmer", DOC_WID_PERSDOC, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(dgSession, "colMaxTeilnehmerPassiv", "Max.TeilnehmerPassiv", "MaxTeilnehmerPassiv", DOC_WID_PERSDOC, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colName", "Name", "Name", 10, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colZeit", "Zeitspanne", "Zeit", 10, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colKategorien", "Kategorien", "Kategorien", 10, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colZusKat", "ZusKategorien", "ZusKategorien", 10, 50, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colVortragender", "Vortragender", "Vortragender", 10, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colOrt", "Ort", "Ort", 10, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colMaxTeilnehmer", "Max.Teilnehmer", "MaxTeilnehmer", 10, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            FMCommon.AddTextboxColumnToDG(dgSession, "colMaxTeilnehmerPassiv", "Max.TeilnehmerPassiv", "MaxTeilnehmerPassiv", 10, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
 
         Catch ex As Exception
             LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Struktur(Session) " + ex.Message, ex)

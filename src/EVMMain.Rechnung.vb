@@ -329,9 +329,8 @@ Partial Public Class EVMMain
         tbPfadBestaetigung.Text = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathBestaetigung", "")
         tbPfadRechnung.Text = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathRechnung", "")
 
-        ' The constant is reused as a 10/10 pixel offset for the menu relative to the clicked
-        ' control.
-        cmsVerwaltung.Show(sender, EVMMain.DOC_WID_PERSDOC, EVMMain.DOC_WID_PERSDOC)
+        ' The menu opens 10/10 pixels off the clicked control.
+        cmsVerwaltung.Show(sender, 10, 10)
     End Sub
 
     Private Sub cmnuPfadBestaetigung_Click(sender As System.Object, e As System.EventArgs) Handles cmnuPfadBestaetigung.Click

@@ -465,16 +465,16 @@ Partial Public Class EVMMain
     End Sub
     Private Sub LoadStrukturTermin()
         Try
-            AddTextboxColumnToDG(dgAnzeige, "colTerminAutoId", "ID", "autoidTermin", DOC_WID_PERSDOC, 25, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colTermin", "Terminbeschreibung", "terminbeschreibung", DOC_WID_PERSDOC, 180, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colOrt", "Seminarort", "seminarort", DOC_WID_PERSDOC, 120, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colTerminVon", "Termin Von", "terminvon", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colTerminBis", "Termin Bis", "terminbis", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colZeitangabe", "Zeit", "zeitangabe", DOC_WID_PERSDOC, 120, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colTeilnehmerMax", "Max. Teilnehmer", "TeilnehmermaxAnzeige", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colCntAngemeldete", "Anzahl Angemeldete", "cntAngemeldete", DOC_WID_PERSDOC, 85, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colCntTeilnehmer", "Anzahl Teilnehmer", "cntTeilnehmer", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None)
-            AddTextboxColumnToDG(dgAnzeige, "colCntFreie", "Anzahl Freie", "cntFreie", DOC_WID_PERSDOC, 80, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colTerminAutoId", "ID", "autoidTermin", 10, 25, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colTermin", "Terminbeschreibung", "terminbeschreibung", 10, 180, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colOrt", "Seminarort", "seminarort", 10, 120, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colTerminVon", "Termin Von", "terminvon", 10, 80, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colTerminBis", "Termin Bis", "terminbis", 10, 80, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colZeitangabe", "Zeit", "zeitangabe", 10, 120, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colTeilnehmerMax", "Max. Teilnehmer", "TeilnehmermaxAnzeige", 10, 80, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colCntAngemeldete", "Anzahl Angemeldete", "cntAngemeldete", 10, 85, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colCntTeilnehmer", "Anzahl Teilnehmer", "cntTeilnehmer", 10, 80, DataGridViewAutoSizeColumnsMode.None)
+            AddTextboxColumnToDG(dgAnzeige, "colCntFreie", "Anzahl Freie", "cntFreie", 10, 80, DataGridViewAutoSizeColumnsMode.None)
 
 
             ' These columns are missing only for users at level 100 or below without write
@@ -490,7 +490,7 @@ Partial Public Class EVMMain
             AddImageColumnToDG(dgAnzeige, "colReportTeilnehmerliste", My.Resources.Report, 30)
 
             AddCheckboxColumnToDG(dgAnzeige, "colCHKOeffentlichTermin", "Öffentlich", "isoeffentlich", 70, DataGridViewAutoSizeColumnsMode.None, False)
-            AddTextboxColumnToDG(dgAnzeige, "colKursAutoId", "Kursautoid", "autoidKurs", DOC_WID_PERSDOC, DOC_WID_PERSDOC, DataGridViewAutoSizeColumnsMode.None, , False)
+            AddTextboxColumnToDG(dgAnzeige, "colKursAutoId", "Kursautoid", "autoidKurs", 10, 10, DataGridViewAutoSizeColumnsMode.None, , False)
         Catch ex As Exception
             TORTERIO.LogHandler.ShowError(GetType(EVMMain), "Fehler beim Laden der Struktur " & ex.Message, ex)
         End Try

@@ -239,15 +239,15 @@ Partial Public Class EVMMain
             End If
 
             'kurse neu sortieren
-            Dim newSort As Integer = DOC_WID_PERSDOC
-            ' Every course under the root is renumbered in tree order in steps of
-            ' DOC_WID_PERSDOC, starting at that value. With three courses the sort values
-            ' become 10, 20 and 30, whatever they were before.
+            Dim newSort As Integer = 10
+            ' Every course under the root is renumbered in tree order in steps of 10, starting
+            ' at 10. With three courses the sort values become 10, 20 and 30, whatever they were
+            ' before.
             For Each k As TreeNode In trvSchulung.Nodes(0).Nodes
                 Dim dr As DataRow = k.Tag
                 Dim CmdString As String = "update t_evm_kurse set sortierung=" & newSort & " where autoid=" & dr("autoid")
                 m_ds.ExcecuteNonQuery(CmdString)
-                newSort += DOC_WID_PERSDOC
+                newSort += 10
             Next
 
             droppedNodeTemp.EnsureVisible()

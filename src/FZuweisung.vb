@@ -78,8 +78,9 @@ Public Class FZuweisung
 
             If chkWarteliste.Checked Then
                 ' The where condition on zuw only matches persons that have an assignment row for
-                ' this course with status 2 or 8, so the left join keeps no unmatched persons.
-                sSql &= " and zuw.KursID=" & m_KursId & " and (StatusID =" & 2 & " or statusid=" & 8 & ")" 'Registriert und Warteliste sichtbar
+                ' this course with status KeineZuweisung or Warteliste, so the left join keeps no
+                ' unmatched persons.
+                sSql &= " and zuw.KursID=" & m_KursId & " and (StatusID =" & EnumStatusSchulung.KeineZuweisung & " or statusid=" & EnumStatusSchulung.Warteliste & ")" 'Registriert und Warteliste sichtbar
             End If
             Dim dt As DataTable = m_ds.RunQuery(sSql)
 
