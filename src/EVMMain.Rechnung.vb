@@ -10,7 +10,7 @@ Partial Public Class EVMMain
         Try
             Dim s As String = ""
             Dim strReportPath As String = IO.Path.Combine(TORTERIO.PlugInLib.PlugInManager.AppDataPath, "Templates")
-            Dim arquox8() As String
+            Dim arFiles() As String
             Dim strSaveP As String = TORTERIO.PropertyService.Get(Of String)("RKVView.Eventmanagement.SavePathRechnung", "D:\tmp\Schulungen")
             s += "Beginn Ausgabe" + vbCrLf
             s += "Vorlagepfad: " + strReportPath + vbCrLf
@@ -21,13 +21,13 @@ Partial Public Class EVMMain
             ' Only files whose name starts with today's date prefix count toward numbering. With
             ' none, numbering starts at 101. A missing folder throws here and aborts the whole
             ' run.
-            arquox8 = IO.Directory.GetFiles(strSaveP, (TORTERIO.BLL.FMCommon.ToX8Date(Now) + "*"))
-            Array.Sort(arquox8)
+            arFiles = IO.Directory.GetFiles(strSaveP, (TORTERIO.BLL.FMCommon.ToX8Date(Now) + "*"))
+            Array.Sort(arFiles)
 
             Dim filename As String
 
-            If arquox8.Length > 0 Then
-                For Each filename In arquox8
+            If arFiles.Length > 0 Then
+                For Each filename In arFiles
                     ' Skips the separator and the eight date characters, then reads the
                     ' three-digit number. Example: folder "D:\tmp\Schulungen" (17 characters)
                     ' gives index 26, so "…\<date>103_…" yields 103 + 1 = 104. The value comes
@@ -357,7 +357,7 @@ Partial Public Class EVMMain
         End Try
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles cmdKalendar.Click
+    Private Sub cmdKalendar_Click(sender As System.Object, e As System.EventArgs) Handles cmdKalendar.Click
         Try
             Dim diag As Calendaransicht
             diag = New Calendaransicht(m_ds, m_pluginmanager)

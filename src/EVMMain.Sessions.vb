@@ -332,7 +332,7 @@ Partial Public Class EVMMain
             Next
 
         End If
-        Dim sihotname As String = ""
+        Dim sHotelZimmer As String = ""
         For Each kv As KeyValuePair(Of String, Generic.List(Of String)) In ZimmerProHotel
             Dim drZimmer() As DataRow
             ' Single quotes are doubled for the DataTable.Select filter. The match count is the
@@ -340,10 +340,10 @@ Partial Public Class EVMMain
             drZimmer = dt.Select("Hotelname = '" & kv.Key.Replace("'", "''") & "'")
             ' The label shows each hotel as "Name: (counted/rows)", for example "Name: (3/5)".
             ' Entries are separated by two spaces, and the trailing spaces are trimmed afterwards.
-            sihotname = sihotname & kv.Key & ": (" & kv.Value.Count & "/" & drZimmer.Length & ")  "
+            sHotelZimmer = sHotelZimmer & kv.Key & ": (" & kv.Value.Count & "/" & drZimmer.Length & ")  "
         Next
-        sihotname = sihotname.TrimEnd()
-        Me.lbHotelZimmerbelegt.Text = sihotname
+        sHotelZimmer = sHotelZimmer.TrimEnd()
+        Me.lbHotelZimmerbelegt.Text = sHotelZimmer
     End Sub
 #End Region
 

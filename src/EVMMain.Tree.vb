@@ -75,7 +75,7 @@ Partial Public Class EVMMain
 
     End Sub
 
-    Private Sub FLMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub EVMMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' The setting defaults to False when the property is missing.
         m_CdayMode = TORTERIO.PropertyService.Get(Of Boolean)("RKKView.Eventmanagement.CDayMode", False)
@@ -363,14 +363,14 @@ Partial Public Class EVMMain
 
             'wenn ein Termin selektiert wurde, dann muss das Tab Session bearbeiten sichtbar gemacht werden
             If e.Node.Level = 2 Then
-                If TabControl1.TabPages.Contains(TabSessionBearbeiten) = False Then TabControl1.TabPages.Insert(m_TabMieteIndex, TabSessionBearbeiten)
+                If TabControl1.TabPages.Contains(TabSessionBearbeiten) = False Then TabControl1.TabPages.Insert(m_TabSessionIndex, TabSessionBearbeiten)
 
             Else
                 If TabControl1.TabPages.Contains(TabSessionBearbeiten) Then
                     ' The session tab's position is remembered before removal so it can be
-                    ' reinserted at the same place. m_TabMieteIndex starts at 0 and holds a real
+                    ' reinserted at the same place. m_TabSessionIndex starts at 0 and holds a real
                     ' index only after a removal.
-                    m_TabMieteIndex = TabControl1.TabPages.IndexOf(TabSessionBearbeiten)
+                    m_TabSessionIndex = TabControl1.TabPages.IndexOf(TabSessionBearbeiten)
                     TabControl1.TabPages.Remove(TabSessionBearbeiten)
                 End If
             End If

@@ -38,7 +38,7 @@ Partial Public Class EVMMain
             Dim fTerminAdd As New FTerminAdd(m_ds, CInt(drKurs("kursautoid")), drKurs("kurzbez").ToString, EnumTerminStatus.Neu, 0)
             fTerminAdd.StartPosition = FormStartPosition.CenterParent
             If fTerminAdd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim tree As New TreeNode(fTerminAdd.pTerminbez, 1, 1)
+                Dim Node As New TreeNode(fTerminAdd.pTerminbez, 1, 1)
                 'Termin-HStruktur holen
                 Dim drTermin As DataRow = TORTERIO.BLL.FMEventmanagement.GetTerminByTerminAutoid(m_ds, fTerminAdd.pTerminID)
                 Dim NodeText As String = ""
@@ -49,11 +49,11 @@ Partial Public Class EVMMain
                 Else
                     NodeText = fTerminAdd.pTerminbez
                 End If
-                tree.Text = NodeText
-                tree.Tag = drTermin
+                Node.Text = NodeText
+                Node.Tag = drTermin
                 ' The selected node is the course whose kursautoid was given to the dialog, so the
                 ' date goes under it.
-                trvSchulung.SelectedNode.Nodes.Add(tree)
+                trvSchulung.SelectedNode.Nodes.Add(Node)
             End If
             ' This runs even when the dialog is cancelled.
             LoadDatenTermin(CInt(drKurs("kursautoid")))
@@ -169,7 +169,7 @@ Partial Public Class EVMMain
 
     End Sub
 
-    Public Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles trvSchulung.ItemDrag
+    Public Sub trvSchulung_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles trvSchulung.ItemDrag
         ' Only level 1 nodes, the courses under the root, can be dragged. Dates at level 2 are
         ' never moved this way.
         If CType(e.Item, TreeNode).Level = 1 Then
@@ -177,7 +177,7 @@ Partial Public Class EVMMain
         End If
     End Sub
 
-    Public Sub TreeView1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles trvSchulung.DragEnter
+    Public Sub trvSchulung_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles trvSchulung.DragEnter
         ' The format name is the full type name of the TreeNode passed to DoDragDrop. Other data
         ' gets no drop effect.
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
@@ -187,7 +187,7 @@ Partial Public Class EVMMain
         End If
     End Sub
 
-    Public Sub TreeView1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles trvSchulung.DragOver
+    Public Sub trvSchulung_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles trvSchulung.DragOver
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
             Dim targetPoint As Point
             Dim targetNode As TreeNode
@@ -216,7 +216,7 @@ Partial Public Class EVMMain
         End If
     End Sub
 
-    Public Sub TreeView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles trvSchulung.DragDrop
+    Public Sub trvSchulung_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles trvSchulung.DragDrop
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
             Dim selectedTree As TreeView = CType(sender, TreeView)
             Dim droppedNodeTemp As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)

@@ -18,7 +18,7 @@ Partial Public Class EVMMain
     ''' These three Integer fields hold 0 until assigned. A read before assignment looks the
     ''' same as a stored 0.
     ''' </summary>
-    Private m_TabMieteIndex As Integer
+    Private m_TabSessionIndex As Integer
     Private m_terminid As Integer
     Private m_kursid As Integer
 

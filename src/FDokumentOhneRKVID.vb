@@ -89,25 +89,25 @@ Public Class FDokumentOhneRKVID
         Try
             ' Produces category strings that end in ";". For example, CatID 5 and WID 12 give "5;"
             ' and "5,12;".
-            Dim j As New TORTERIO.BLL.Documents.FDocAdd(m_ds, DRARALIOSecurityProvider.CurrentUser, m_CatID & ";", m_CatID & "," & m_WID & ";", "")
-            If j.ShowDialog() = DialogResult.OK Then
+            Dim docAdd As New TORTERIO.BLL.Documents.FDocAdd(m_ds, DRARALIOSecurityProvider.CurrentUser, m_CatID & ";", m_CatID & "," & m_WID & ";", "")
+            If docAdd.ShowDialog() = DialogResult.OK Then
 
-                Dim docuemnt As TORTERIO.BLL.Documents.Document = j.Document
-                docuemnt.KeyType = DocumentHelper.DocumentKeyType.Individual
-                docuemnt.Key = m_HID
+                Dim doc As TORTERIO.BLL.Documents.Document = docAdd.Document
+                doc.KeyType = DocumentHelper.DocumentKeyType.Individual
+                doc.Key = m_HID
                 ' Dashes in the key become folder levels. For example, "A-B" becomes root\A\B,
                 ' using the default root when the property is unset.
-                docuemnt.RootFolder = System.IO.Path.Combine(TORTERIO.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
+                doc.RootFolder = System.IO.Path.Combine(TORTERIO.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
 
 
-                Call DocumentHelper.AddDocument(docuemnt, m_ds, m_pluginmanager, DRARALIOSecurityProvider.CurrentUser.ID)
+                Call DocumentHelper.AddDocument(doc, m_ds, m_pluginmanager, DRARALIOSecurityProvider.CurrentUser.ID)
 
                 ' This replaces m_dt, so unsaved grid edits are discarded.
                 LoadDaten()
 
 
             End If
-            j.Dispose()
+            docAdd.Dispose()
         Catch ex As Exception
             TORTERIO.LogHandler.ShowError(GetType(FDokumentOhneRKVID), "Fehler " & ex.Message, ex)
         End Try
@@ -119,16 +119,16 @@ Public Class FDokumentOhneRKVID
         Try
 
             ' Only rows in the Modified state are written. Rows in any other state are skipped.
-            For Each dt As DataRow In m_dt.Rows
-                If dt.RowState = DataRowState.Modified Then
+            For Each dr As DataRow In m_dt.Rows
+                If dr.RowState = DataRowState.Modified Then
 
                     ' Apostrophes are doubled so that a title or note containing one does not end
                     ' the SQL string literal early. The same id value keys both t_doc_ext.docid
                     ' and ixdoc.id.
-                    sql = "update t_doc_ext set bezeichnung='" & Convert.ToString(dt("bezeichnung")).Replace("'", "''") & "',az='" & Convert.ToString(dt("az")).Replace("'", "''") & "' where docid=" & dt("id")
+                    sql = "update t_doc_ext set bezeichnung='" & Convert.ToString(dr("bezeichnung")).Replace("'", "''") & "',az='" & Convert.ToString(dr("az")).Replace("'", "''") & "' where docid=" & dr("id")
                     m_ds.ExcecuteNonQuery(sql)
 
-                    sql = "update ixdoc set tooltip ='" & Convert.ToString(dt("tooltip")).Replace("'", "''") & "' where id=" & dt("id")
+                    sql = "update ixdoc set tooltip ='" & Convert.ToString(dr("tooltip")).Replace("'", "''") & "' where id=" & dr("id")
                     m_ds.ExcecuteNonQuery(sql)
 
                 End If

@@ -196,7 +196,7 @@ Public Class FTerminAdd
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Try
-            Dim KursautoID As Integer = 0
+            Dim NeueTerminAutoid As Integer = 0
             If cbBeschreibung.Text.ToString() <> String.Empty Then
                 Dim dPreis As Double = 0
                 ' An empty or non-numeric price is saved as 0 without a warning. IsNumeric and
@@ -226,14 +226,14 @@ Public Class FTerminAdd
                     If FMEventmanagement.InsertTermin(m_ds, m_KursAutoid, cbBeschreibung.Text, dtpVon.Value, dtpBis.Value,
                                                       CInt(tbDauer.Value), CInt(tbTeilnehmerMin.Value),
                                                       CInt(tbTeilnehmerMax.Value), tbSeminarort.Text.ToString(),
-                                                      tbZeitangabe.Text.ToString(), KursautoID, chkAktiv.Checked,
+                                                      tbZeitangabe.Text.ToString(), NeueTerminAutoid, chkAktiv.Checked,
                                                       tbTrainer.Text.ToString(), dPreis,
                                                       tbAnmerkung.Text, tbBeschreibungKurz.Text.ToString(), stTerminIDs) Then
 
                         MsgBox("Termin erfolgreich angelegt.", MsgBoxStyle.Information)
                         'Rückgabewerte setzen
                         pTerminbez = cbBeschreibung.Text.ToString()
-                        pTerminID = KursautoID
+                        pTerminID = NeueTerminAutoid
 
                         'Termin auf Bearbeiten-Status stellen
                         m_TerminAutoid = CInt(pTerminID)

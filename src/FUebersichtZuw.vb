@@ -17,7 +17,7 @@ Public Class FUebersichtZuw
     Private m_Pluginmanager As PlugInManager
     Private m_SecPolicy As DRARALIOSecurityPolicy
 
-    Public Sub New(ByVal ds As TORTERIODataSource, ByVal KursAutoid As Integer, ByVal TerminAutoid As Integer, ByVal PluingM As PlugInManager)
+    Public Sub New(ByVal ds As TORTERIODataSource, ByVal KursAutoid As Integer, ByVal TerminAutoid As Integer, ByVal PluginM As PlugInManager)
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
 
@@ -27,7 +27,7 @@ Public Class FUebersichtZuw
         m_ds = ds
         m_KursID = KursAutoid
         m_TerminID = TerminAutoid
-        m_Pluginmanager = PluingM
+        m_Pluginmanager = PluginM
         ' Columns must exist before LoadDaten binds the table, since automatic column generation
         ' is off. LoadFilter runs last: binding cmbFilter can raise SelectedIndexChanged, which
         ' reloads the grid.
@@ -158,7 +158,7 @@ Public Class FUebersichtZuw
         End Try
     End Sub
 
-    Private Sub dgTermin_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgzuw.CellClick
+    Private Sub dgzuw_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgzuw.CellClick
         ' Any cell click enables saving, even if nothing was changed.
         cmdSave.Enabled = True
     End Sub

@@ -151,7 +151,7 @@ Public Class FZuweisung
     End Sub
 
 
-    Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSaveFirma.Click
+    Private Sub cmdSaveFirma_Click(sender As Object, e As EventArgs) Handles cmdSaveFirma.Click
         Dim row As DataGridViewRow
         Try
 
@@ -171,7 +171,7 @@ Public Class FZuweisung
     End Sub
 
 
-    Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdCloseFirma.Click
+    Private Sub cmdCloseFirma_Click(sender As Object, e As EventArgs) Handles cmdCloseFirma.Click
         Me.Close()
     End Sub
 

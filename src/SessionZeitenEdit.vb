@@ -17,10 +17,10 @@ Public Class SessionZeitenEdit
         m_ds = ds
         lbTag.Text = constlbTag & TagDatum
 
-        ' Only the columns added in LoadSturkutSessionTime are shown. They must exist before
+        ' Only the columns added in LoadStrukturSessionTime are shown. They must exist before
         ' LoadDataFromDT binds the table, because they bind by field name.
         dgSessionTime.AutoGenerateColumns = False
-        LoadSturkutSessionTime()
+        LoadStrukturSessionTime()
         LoadDataFromDT()
 
     End Sub
@@ -35,7 +35,7 @@ Public Class SessionZeitenEdit
         End If
     End Sub
 
-    Private Sub LoadSturkutSessionTime()
+    Private Sub LoadStrukturSessionTime()
         Try
             TORTERIO.BLL.FMCommon.AddImageColumnToDG(dgSessionTime, "ColDelete", My.Resources.delete, 30, Nothing)
             TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgSessionTime, "ColSesID", "SesTimeID", "AutoId", 10, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)

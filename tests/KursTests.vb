@@ -59,15 +59,15 @@ Public Class KursTests
         Using p As New Plugin
             Dim tree = p.Main.trvSchulung
             Dim sortierung = Function() String.Join(",", Plugin.Ds.RunQuery("select concat(kurzbez, ':', sortierung) from t_evm_kurse order by sortierung").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
-            Dim drop = Sub(n As TreeNode) p.Main.TreeView1_DragDrop(tree, New DragEventArgs(New DataObject(n), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            Dim drop = Sub(n As TreeNode) p.Main.trvSchulung_DragDrop(tree, New DragEventArgs(New DataObject(n), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
             Dim e As New DragEventArgs(New DataObject("text"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.None)
-            p.Main.TreeView1_DragEnter(tree, e)
+            p.Main.trvSchulung_DragEnter(tree, e)
             Assert.Equal(DragDropEffects.None, e.Effect)
             e = New DragEventArgs(New DataObject(tree.Nodes(0).Nodes(1)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.None)
-            p.Main.TreeView1_DragEnter(tree, e)
+            p.Main.trvSchulung_DragEnter(tree, e)
             Assert.Equal(DragDropEffects.Move, e.Effect)
             p.SelectNode(0)
-            p.Main.TreeView1_DragDrop(tree, e)
+            p.Main.trvSchulung_DragDrop(tree, e)
             Assert.Equal("GRUND:10,AWS:20,BRAND:30", sortierung())
             p.Main.chkAktivKurs.Checked = True
             Assert.Equal({"Grundschulung Facility Management", "Anwenderseminar", "Brandschutzschulung"}, tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
