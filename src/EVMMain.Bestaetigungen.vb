@@ -133,7 +133,7 @@ Partial Public Class EVMMain
             ' "Firma GmbH" no trimming is done, giving "K01_Dr.A.B._Firma.doc". Both branches
             ' replace ":" with "_".
             If arrRF(0) = String.Empty Then
-                tSaveFilePfad = tFileSavePfad & "\" & drv("kurskurz").ToString & "_" & drv("ident").ToString.TrimEnd("."c).ToString.Replace(" ", "").Replace(":", "_") & ".doc"
+                tSaveFilePfad = tFileSavePfad & "\" & drv("kurskurz").ToString & "_" & drv("ident").ToString.TrimEnd("."c).Replace(" ", "").Replace(":", "_") & ".doc"
             Else
                 tSaveFilePfad = tFileSavePfad & "\" & drv("kurskurz").ToString & "_" & drv("ident").ToString.Replace(" ", "").Replace(":", "_") & "_" & arrRF(0).Replace(":", "_") & ".doc"
             End If
@@ -350,7 +350,6 @@ Partial Public Class EVMMain
                         Dim tSaveFilePfad As String = GetSaveFilePfad(drv, tFileSavePfad)
                         ' Confirmations are sent only for the customer setting "TORTERIO".
                         If TORTERIO.PropertyService.Get(Of String)("RKVView.Costumer", "TORTERIO") = "TORTERIO" Then
-                            Dim tMessageOut As String = ""
                             If BestaetigungISHCDay(tfilepfad,
                                                 tSaveFilePfad,
                                                 tReturnMessage,

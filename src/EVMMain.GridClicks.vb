@@ -149,7 +149,7 @@ Partial Public Class EVMMain
                         If Not IsDBNull(rowView("cntAngemeldete")) Then
                             cntAngemeldete = CInt(rowView("cntAngemeldete"))
                         End If
-                        Dim frmZU As FZuweisung = New FZuweisung(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), cntAngemeldete, CInt((rowView("teilnehmermax"))))
+                        Dim frmZU As FZuweisung = New FZuweisung(m_ds, CInt(rowView("AutoIdkurs")), CInt(rowView("AutoIdTermin")), cntAngemeldete, CInt(rowView("teilnehmermax")))
                         frmZU.StartPosition = FormStartPosition.CenterParent
                         frmZU.ShowDialog()
                         frmZU.Dispose()
@@ -375,7 +375,7 @@ Partial Public Class EVMMain
             ' Write access comes from the plug-in's inherited policy; the add-link button follows
             ' the policy passed in by the caller.
             Dim docForm As New FDoc(ds, PluginM, DOC_CAT_PERSDOC, DOC_WID_PERSDOC, persMandantPath, secpolOfMDocAdd.AllowWrite, Path.Combine(EVMDocPath, persMandantPath)) With {.DocServerPath = DocServerLib.DocServer.SettingDocServerPath, .DocServerVerifyPath = DocServerLib.DocServer.SettingDocServerVerifyPath, .DocServerTimeOut = DocServerLib.DocServer.SettingDocServerTimeOut, .DocServerUse = DocServerLib.DocServer.SettingUseDocServer, .ShowAddLink = SecPolicy.AllowWrite}
-            Dim dlg As DialogResult = docForm.ShowDialog()
+            docForm.ShowDialog()
 
             docForm.Dispose()
         Catch ex As Exception

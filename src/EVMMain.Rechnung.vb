@@ -33,7 +33,7 @@ Partial Public Class EVMMain
                     ' gives index 26, so "…\<date>103_…" yields 103 + 1 = 104. The value comes
                     ' from the last file by name. Non-digit characters there fail the
                     ' conversion and end in the outer Catch.
-                    rCount = filename.ToString.Substring(strSaveP.Length + 9, 3) + 1
+                    rCount = filename.Substring(strSaveP.Length + 9, 3) + 1
                 Next
             End If
             Dim diag As Rechnungscount
@@ -126,7 +126,7 @@ Partial Public Class EVMMain
                             ' PNR, otherwise empty.
                             If Not IsDBNull(rv.Item("Rechnungsemail")) AndAlso rv.Item("Rechnungsemail").ToString() <> "" Then
                                 objDoc.Bookmarks.Item("Email").Range.Text = rv.Item("Rechnungsemail")
-                            ElseIf sEmail.ToString() <> String.Empty Then
+                            ElseIf sEmail <> String.Empty Then
                                 objDoc.Bookmarks.Item("Email").Range.Text = sEmail
                             Else
                                 objDoc.Bookmarks.Item("Email").Range.Text = ""

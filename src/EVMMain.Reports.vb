@@ -39,8 +39,6 @@ Partial Public Class EVMMain
                 d.Columns.Add("FullText", GetType(String))
                 d.Columns.Add("QRCode", GetType(Byte()))
 
-                Dim i As Integer = 1
-
                 For Each r As DataGridViewRow In dgAnzeige.Rows
                     ' A row is used only when both colCHK and colCHKGutschein are ticked. The
                     ' voucher cell is compared as lower-case text, so both Boolean True and the
@@ -69,17 +67,15 @@ Partial Public Class EVMMain
                         ' This text, e.g. "Dr. X Y, Firma Z", is what the voucher QR code holds.
                         dr("FullText") = dr("Name") & ", " & dr("Firma")
 
-                        Dim _currentQRCode As Bitmap
                         Dim mCode As System.Drawing.Bitmap = TORTERIO.QRCode.QRCode.GetQRCode(CStr(dr("FullText")), 220, QRCode.BorderSize.default)
                         ' The code is copied to a 1bpp indexed bitmap so the stored BMP is
                         ' monochrome. The source bitmap is freed right away, and the copy is freed
                         ' once its bytes are saved.
                         Dim cloneBitmap As System.Drawing.Bitmap = mCode.Clone(New Rectangle(0, 0, mCode.Width, mCode.Height), PixelFormat.Format1bppIndexed)
-                        _currentQRCode = cloneBitmap
                         mCode.Dispose()
 
                         Dim cStream = New System.IO.MemoryStream
-                        _currentQRCode.Save(cStream, System.Drawing.Imaging.ImageFormat.Bmp)
+                        cloneBitmap.Save(cStream, System.Drawing.Imaging.ImageFormat.Bmp)
                         Dim bb(cStream.Length) As Byte
                         ' Save leaves the stream at its end, so it must be rewound before reading
                         ' the bytes back.
@@ -90,7 +86,6 @@ Partial Public Class EVMMain
                         cloneBitmap.Dispose()
 
                         d.Rows.Add(dr)
-                        i += 1
                     End If
 
                 Next
@@ -107,7 +102,7 @@ Partial Public Class EVMMain
                 Dim sURL = TORTERIO.BLL.FMWebLayer.GetRKVViewWebURL(m_ds)
                 ' Without a configured web URL, the report still gets the copy, but QRCode stays
                 ' empty in every row.
-                If sURL.ToString() <> String.Empty Then
+                If sURL <> String.Empty Then
                     For Each r As DataRow In d.Rows
 
                         ' The PNR goes into the link only in encrypted form. The characters +, =
@@ -116,14 +111,12 @@ Partial Public Class EVMMain
                         Dim s As String = AESCrypto.EncryptByPassword(CStr(r("PNR")), DecryptPW, DecrypSalt)
                         s = sURL + "EventMgmt/EventMgmt/PersAgenda?user=" & Replace(Replace(Replace(s, "+", "%2B"), "=", "%3D"), "/", "%2F")
 
-                        Dim _currentQRCode As Bitmap
                         Dim mCode As System.Drawing.Bitmap = TORTERIO.QRCode.QRCode.GetQRCode(s, 420, QRCode.BorderSize.default)
                         Dim cloneBitmap As System.Drawing.Bitmap = mCode.Clone(New Rectangle(0, 0, mCode.Width, mCode.Height), PixelFormat.Format1bppIndexed)
-                        _currentQRCode = cloneBitmap
                         mCode.Dispose()
 
                         Dim cStream = New System.IO.MemoryStream
-                        _currentQRCode.Save(cStream, System.Drawing.Imaging.ImageFormat.Bmp)
+                        cloneBitmap.Save(cStream, System.Drawing.Imaging.ImageFormat.Bmp)
                         Dim bb(cStream.Length) As Byte
                         cStream.Position = 0
                         cStream.Read(bb, 0, bb.Length)

@@ -28,13 +28,10 @@ Partial Public Class EVMMain
         End If
     End Sub
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        Dim drSelect As DataGridViewRow
-
         ' Flushes the editor fields into the selected grid row before the table is scanned.
         ' Without this, edits to the current row would not count as Modified and would not be
         ' saved. The handler ignores sender and e, so Nothing is passed.
         DgSession_RowLeave(Nothing, Nothing)
-        If Me.dgSession.SelectedRows.Count > 0 Then drSelect = Me.dgSession.SelectedRows.Item(0)
         Dim dt As DataTable = dgSession.DataSource
         ' Before a date's sessions are loaded there is nothing to save.
         If dt Is Nothing Then Exit Sub
@@ -381,7 +378,6 @@ Partial Public Class EVMMain
         Try
             ' The menu item's Tag carries the id of the date to assign to.
             Dim terminid = CStr(CType(sender, ToolStripMenuItem).Tag)
-            Dim dtPanzeige As DataTable = DirectCast(Me.dgAnzeige.DataSource, DataTable)
             For Each rowteil As DataGridViewRow In Me.dgAnzeige.Rows
                 ' Only rows ticked in colCHK are assigned.
                 If rowteil.Cells("colCHK").Value = True Then
@@ -400,7 +396,6 @@ Partial Public Class EVMMain
     Private Sub AddBegleitpersontoTermin(sender As Object, e As EventArgs)
         Try
             Dim terminid = CType(sender, ToolStripMenuItem).Tag
-            Dim dtPanzeige As DataTable = DirectCast(Me.dgAnzeige.DataSource, DataTable)
             For Each rowteil As DataGridViewRow In Me.dgAnzeige.Rows
                 If rowteil.Cells("colCHK").Value = True Then
                     Dim drv As DataRowView = DirectCast(rowteil.DataBoundItem, DataRowView)

@@ -194,7 +194,7 @@ Partial Public Class EVMMain
             ' Get the tree object which is the sender
             Dim selectedTree As TreeView = CType(sender, TreeView)
             ' Retrieve the client coordinates of the drop location.
-            targetPoint = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
+            targetPoint = selectedTree.PointToClient(New Point(e.X, e.Y))
             ' Select the node at the mouse position.
             targetNode = selectedTree.GetNodeAt(targetPoint)
             ' The selection follows the cursor so that DragDrop can read the target from

@@ -67,10 +67,10 @@ Partial Public Class EVMMain
             For Each column As DataGridViewColumn In dgAnzeige.Columns
                 ' Each column gets two settings, keyed by plug-in name, view "Uebersicht", current
                 ' user ID and column name.
-                FMWPFLayer.SaveListenansicht(m_ds, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, column.Name.ToString, "Width", CStr(column.Width))
+                FMWPFLayer.SaveListenansicht(m_ds, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, column.Name, "Width", CStr(column.Width))
                 ' DisplayIndex stores the on-screen order, not the column's position in the
                 ' Columns collection.
-                FMWPFLayer.SaveListenansicht(m_ds, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, column.Name.ToString, "Index", CStr(column.DisplayIndex))
+                FMWPFLayer.SaveListenansicht(m_ds, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, column.Name, "Index", CStr(column.DisplayIndex))
             Next
 
             MsgBox("Speichern der Ansichtseinstellungen erfolgreich", vbInformation)

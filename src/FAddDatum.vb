@@ -37,7 +37,7 @@ Public Class FAddDatum
 
             FMCommon.AddTextboxColumnToDG(dgDokumente, "colDatum", "Datum", "datumausgabe",
                           10, 100, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddDeleteColumnToDG((dgDokumente))
+            FMCommon.AddDeleteColumnToDG(dgDokumente)
 
         Catch ex As Exception
             LogHandler.ShowError(GetType(FAddDatum), " " + vbNewLine + ex.Message, ex)

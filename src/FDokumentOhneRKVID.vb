@@ -65,9 +65,6 @@ Public Class FDokumentOhneRKVID
     Private Sub LoadDaten()
         Try
 
-            Dim m_pfad As String = System.IO.Path.Combine(TORTERIO.PropertyService.Get("RKVView.Eventmanagement.RootPathDokumente", "L:\RKVView_Dokumente"), m_HID.Replace("-", System.IO.Path.DirectorySeparatorChar))
-
-
             m_dt = TORTERIO.BLL.FMDocuments.SelectDocuments(m_ds, DocumentHelper.DocumentKeyType.Individual, m_HID)
             dgDokUebersicht.DataSource = m_dt
 

@@ -128,7 +128,7 @@ Public Class FKursAdd
 
             ' Only group, course ID, short and long name are required. Responsible person, price,
             ' content and category may stay empty.
-            If cbGruppe.Text.ToString <> String.Empty AndAlso cbKursID.Text.ToString <> String.Empty AndAlso cbKurz.Text.ToString <> String.Empty AndAlso cbLang.Text.ToString <> String.Empty Then
+            If cbGruppe.Text <> String.Empty AndAlso cbKursID.Text <> String.Empty AndAlso cbKurz.Text <> String.Empty AndAlso cbLang.Text <> String.Empty Then
 
                 Dim pnr As String = ""
                 ' Tag is DBNull for a loaded NULL column and Nothing for a new course. Both give
@@ -149,8 +149,8 @@ Public Class FKursAdd
                 End If
 
                 If m_KursStatus = EnumKursStatus.Neu Then
-                    If FMEventmanagement.InsertKurs(m_ds, cbKurz.Text.ToString, cbLang.Text.ToString, cbGruppe.Text.ToString, cbKursID.Text.ToString, pKursAutoId, chkAktiv.Checked,
-                                                  pnr.ToString, dPreis, tbKursinhalt.Text.ToString, tbKategorie.Text.ToString) Then
+                    If FMEventmanagement.InsertKurs(m_ds, cbKurz.Text, cbLang.Text, cbGruppe.Text, cbKursID.Text, pKursAutoId, chkAktiv.Checked,
+                                                  pnr, dPreis, tbKursinhalt.Text, tbKategorie.Text) Then
                         MsgBox("Speichern erfolgreich", vbInformation)
                         ' Disabling save keeps a second click from inserting the course again.
                         ' Setting DialogResult closes the dialog when it is shown modally.
@@ -160,7 +160,7 @@ Public Class FKursAdd
 
                 ElseIf m_KursStatus = EnumKursStatus.Bearbeiten Then
                     If FMEventmanagement.UpdateKursByKursAutoid(m_ds, m_KursAutoId, cbGruppe.Text, cbKursID.Text, cbKurz.Text, cbLang.Text, m_UID, chkAktiv.Checked,
-                                                                pnr.ToString, dPreis, tbKursinhalt.Text.ToString, tbKategorie.Text.ToString) Then
+                                                                pnr, dPreis, tbKursinhalt.Text, tbKategorie.Text) Then
                         MsgBox("Speichern erfolgreich", vbInformation)
                         cmdSave.Enabled = False
                         ' After an edit, callers read the course id from pKursAutoId, the same
@@ -206,7 +206,7 @@ Public Class FKursAdd
 
     Private Sub imgKategorie_Click(sender As Object, e As EventArgs) Handles imgKategorie.Click
         Try
-            Dim ssw As New BLL.FDocAddSchlagwort(m_ds, BLL.DRARALIO.enumSchlagwort.sbKategorie, tbKategorie.Text.ToString, "")
+            Dim ssw As New BLL.FDocAddSchlagwort(m_ds, BLL.DRARALIO.enumSchlagwort.sbKategorie, tbKategorie.Text, "")
             If ssw.ShowDialog <> DialogResult.OK Then Exit Sub
             tbKategorie.Text = ssw.Schlagwort
 

@@ -197,7 +197,7 @@ Public Class FTerminAdd
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Try
             Dim NeueTerminAutoid As Integer = 0
-            If cbBeschreibung.Text.ToString() <> String.Empty Then
+            If cbBeschreibung.Text <> String.Empty Then
                 Dim dPreis As Double = 0
                 ' An empty or non-numeric price is saved as 0 without a warning. IsNumeric and
                 ' CDbl follow the current culture, so "12,50" reads as 12.5 under a German
@@ -225,14 +225,14 @@ Public Class FTerminAdd
                 If m_enumTerminStatus = EnumTerminStatus.Neu Then
                     If FMEventmanagement.InsertTermin(m_ds, m_KursAutoid, cbBeschreibung.Text, dtpVon.Value, dtpBis.Value,
                                                       CInt(tbDauer.Value), CInt(tbTeilnehmerMin.Value),
-                                                      CInt(tbTeilnehmerMax.Value), tbSeminarort.Text.ToString(),
-                                                      tbZeitangabe.Text.ToString(), NeueTerminAutoid, chkAktiv.Checked,
-                                                      tbTrainer.Text.ToString(), dPreis,
-                                                      tbAnmerkung.Text, tbBeschreibungKurz.Text.ToString(), stTerminIDs) Then
+                                                      CInt(tbTeilnehmerMax.Value), tbSeminarort.Text,
+                                                      tbZeitangabe.Text, NeueTerminAutoid, chkAktiv.Checked,
+                                                      tbTrainer.Text, dPreis,
+                                                      tbAnmerkung.Text, tbBeschreibungKurz.Text, stTerminIDs) Then
 
                         MsgBox("Termin erfolgreich angelegt.", MsgBoxStyle.Information)
                         'Rückgabewerte setzen
-                        pTerminbez = cbBeschreibung.Text.ToString()
+                        pTerminbez = cbBeschreibung.Text
                         pTerminID = NeueTerminAutoid
 
                         'Termin auf Bearbeiten-Status stellen
@@ -250,13 +250,13 @@ Public Class FTerminAdd
                         m_DialogResult = Windows.Forms.DialogResult.OK
                     End If
                 ElseIf m_enumTerminStatus = EnumTerminStatus.Bearbeiten Then
-                    If FMEventmanagement.UpdateTerminByTerminAutoid(m_ds, m_TerminAutoid, cbBeschreibung.Text, CDate(dtpVon.Value.ToString), CDate(dtpBis.Value.ToString),
+                    If FMEventmanagement.UpdateTerminByTerminAutoid(m_ds, m_TerminAutoid, cbBeschreibung.Text, dtpVon.Value, dtpBis.Value,
                                                                     CInt(tbDauer.Value), CInt(tbTeilnehmerMin.Value),
                                                                     CInt(tbTeilnehmerMax.Value), tbZeitangabe.Text,
-                                                                    tbSeminarort.Text, m_UID, chkAktiv.Checked, tbTrainer.Text.ToString(),
-                                                                    dPreis, tbAnmerkung.Text, tbBeschreibungKurz.Text.ToString, stTerminIDs) Then
+                                                                    tbSeminarort.Text, m_UID, chkAktiv.Checked, tbTrainer.Text,
+                                                                    dPreis, tbAnmerkung.Text, tbBeschreibungKurz.Text, stTerminIDs) Then
 
-                        pTerminbez = cbBeschreibung.Text.ToString()
+                        pTerminbez = cbBeschreibung.Text
                         pTerminID = m_TerminAutoid
 
                         'add action record to PM database
@@ -311,7 +311,7 @@ Public Class FTerminAdd
             ' This applies only to new dates. Load fills dtpVon in Bearbeiten mode, which fires
             ' this handler, so the stored end date is not overwritten.
             If m_enumTerminStatus = EnumTerminStatus.Neu Then
-                Dim dt As Date = CDate(dtpVon.Value.ToString)
+                Dim dt As Date = dtpVon.Value
                 Dim weekday As Integer = dt.DayOfWeek
                 ' DayOfWeek counts Sunday as 0 and Friday as 5, so this moves the end date to the
                 ' next Friday from the start date on. For example, a Wednesday start (3) gets two

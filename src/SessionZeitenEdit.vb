@@ -116,7 +116,7 @@ Public Class SessionZeitenEdit
                                 End If
                                 ' Compare returns 1 only when ZeitBis is later. Equal times, such
                                 ' as 09:00 to 09:00, are rejected.
-                                If TimeSpan.Compare(CType(resultValue, TimeSpan), CType(newValue, TimeSpan)) <> 1 Then
+                                If TimeSpan.Compare(CType(resultValue, TimeSpan), newValue) <> 1 Then
                                     btnSave.Enabled = False
                                     e.Cancel = True
                                     dgSessionTime.Rows(e.RowIndex).ErrorText = "ZeitVon muss niedriger als ZeitBis sein!"
@@ -134,7 +134,7 @@ Public Class SessionZeitenEdit
                                 If resultValue.ToString = "" OrElse newValue.ToString = "" Then
                                     Exit Sub
                                 End If
-                                If TimeSpan.Compare(CType(newValue, TimeSpan), CType(resultValue, TimeSpan)) <> 1 Then
+                                If TimeSpan.Compare(newValue, CType(resultValue, TimeSpan)) <> 1 Then
                                     btnSave.Enabled = False
                                     e.Cancel = True
                                     dgSessionTime.Rows(e.RowIndex).ErrorText = "ZeitVon muss niedriger als ZeitBis sein!"
