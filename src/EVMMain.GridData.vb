@@ -180,7 +180,7 @@ Partial Public Class EVMMain
         ' exception goes to the caller.
         Dim lt As Object = terminAutoIds.Split(",")
         Dim d As String = ""
-        Dim abMemo As Object
+        Dim Kurzbeschreibung As Object
 
         ' The label is cleared before the loop, so an exception part way through leaves it empty
         ' rather than showing data from the previous selection.
@@ -188,10 +188,10 @@ Partial Public Class EVMMain
 
         For Each s As String In lt
 
-            abMemo = FMEventmanagement.GetTerminKurzbeschreibung(m_ds, Integer.Parse(s))
+            Kurzbeschreibung = FMEventmanagement.GetTerminKurzbeschreibung(m_ds, Integer.Parse(s))
             Dim dtPers As DataTable = FMEventmanagement.GetPersonenzuTermin(m_ds, Integer.Parse(s))
             ' With &, a Nothing description becomes an empty string, so the entry reads ": n".
-            d &= abMemo & ": "
+            d &= Kurzbeschreibung & ": "
             d &= dtPers.Rows.Count.ToString + "    "
 
         Next
